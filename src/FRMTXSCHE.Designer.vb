@@ -4,12 +4,12 @@ Partial Class FRMTXSCHE
     'Necessario per la Progettazione Windows Form
     Private components As System.ComponentModel.IContainer
 
-    Public WithEvents cmdAnnulla As SytaVan.SOLNONEXButton
-    Public WithEvents cmdConferma As SytaVan.SOLNONEXButton
-    Public WithEvents pnOpzi As SytaVan.SOLNONEXPanel
-    Public WithEvents lbOperazione As SytaVan.SOLNONEXLabel
-    Public WithEvents ckExportPDC As SOLNONEXCheckBox
-    Public WithEvents ckExportSCA As SOLNONEXCheckBox
+    Public WithEvents cmdAnnulla As SytaVan.NTSButton
+    Public WithEvents cmdConferma As SytaVan.NTSButton
+    Public WithEvents pnOpzi As SytaVan.NTSPanel
+    Public WithEvents lbOperazione As SytaVan.NTSLabel
+    Public WithEvents ckExportPDC As NTSCheckBox
+    Public WithEvents ckExportSCA As NTSCheckBox
 
     'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
     'Può essere modificata in Progettazione Windows Form.  
@@ -23,12 +23,12 @@ Partial Class FRMTXSCHE
         MyBase.Dispose(disposing)
     End Sub
     Public Sub InitializeComponent()
-        Me.cmdAnnulla = New SytaVan.SOLNONEXButton
-        Me.cmdConferma = New SytaVan.SOLNONEXButton
-        Me.pnOpzi = New SytaVan.SOLNONEXPanel
-        Me.lbOperazione = New SytaVan.SOLNONEXLabel
-        Me.ckExportSCA = New SOLNONEXCheckBox
-        Me.ckExportPDC = New SOLNONEXCheckBox
+        Me.cmdAnnulla = New SytaVan.NTSButton
+        Me.cmdConferma = New SytaVan.NTSButton
+        Me.pnOpzi = New SytaVan.NTSPanel
+        Me.lbOperazione = New SytaVan.NTSLabel
+        Me.ckExportSCA = New NTSCheckBox
+        Me.ckExportPDC = New NTSCheckBox
         CType(Me.pnOpzi, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.pnOpzi.SuspendLayout()
         CType(Me.ckExportSCA.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -85,7 +85,7 @@ Partial Class FRMTXSCHE
         Me.pnOpzi.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnOpzi.Location = New System.Drawing.Point(0, 0)
         Me.pnOpzi.Name = "pnOpzi"
-        Me.pnOpzi.SOLNONEXActiveTrasparency = True
+        Me.pnOpzi.NTSActiveTrasparency = True
         Me.pnOpzi.Size = New System.Drawing.Size(353, 129)
         Me.pnOpzi.TabIndex = 4
         Me.pnOpzi.Text = "SolnonexPanel1"
@@ -96,7 +96,7 @@ Partial Class FRMTXSCHE
         Me.lbOperazione.BackColor = System.Drawing.Color.Transparent
         Me.lbOperazione.Location = New System.Drawing.Point(12, 9)
         Me.lbOperazione.Name = "lbOperazione"
-        Me.lbOperazione.SOLNONEXDbField = ""
+        Me.lbOperazione.NTSDbField = ""
         Me.lbOperazione.Size = New System.Drawing.Size(199, 13)
         Me.lbOperazione.TabIndex = 1
         Me.lbOperazione.Text = "Selezionare le operazioni da schedulare:"
@@ -108,8 +108,8 @@ Partial Class FRMTXSCHE
         Me.ckExportSCA.EditValue = True
         Me.ckExportSCA.Location = New System.Drawing.Point(32, 63)
         Me.ckExportSCA.Name = "ckExportSCA"
-        Me.ckExportSCA.SOLNONEXCheckValue = "S"
-        Me.ckExportSCA.SOLNONEXUnCheckValue = "N"
+        Me.ckExportSCA.NTSCheckValue = "S"
+        Me.ckExportSCA.NTSUnCheckValue = "N"
         Me.ckExportSCA.Properties.Appearance.BackColor = System.Drawing.Color.Transparent
         Me.ckExportSCA.Properties.Appearance.Options.UseBackColor = True
         Me.ckExportSCA.Properties.Caption = "Esporta scadenze"
@@ -121,8 +121,8 @@ Partial Class FRMTXSCHE
         Me.ckExportPDC.EditValue = True
         Me.ckExportPDC.Location = New System.Drawing.Point(32, 38)
         Me.ckExportPDC.Name = "ckExportPDC"
-        Me.ckExportPDC.SOLNONEXCheckValue = "S"
-        Me.ckExportPDC.SOLNONEXUnCheckValue = "N"
+        Me.ckExportPDC.NTSCheckValue = "S"
+        Me.ckExportPDC.NTSUnCheckValue = "N"
         Me.ckExportPDC.Properties.Appearance.BackColor = System.Drawing.Color.Transparent
         Me.ckExportPDC.Properties.Appearance.Options.UseBackColor = True
         Me.ckExportPDC.Properties.Caption = "Esporta piano dei conti"

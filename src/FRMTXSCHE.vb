@@ -38,10 +38,10 @@ Partial Public Class FRMTXSCHE
         Me.InitControlsBeginEndInit(Me, False)
         Try
 
-            Me.ckExportPDC.SOLNONEXSetParam(Me.oMenu, "Esporta piano dei conti", "S", "N")
-            Me.ckExportSCA.SOLNONEXSetParam(Me.oMenu, "Esporta scadenze", "S", "N")
+            Me.ckExportPDC.NTSSetParam(Me.oMenu, "Esporta piano dei conti", "S", "N")
+            Me.ckExportSCA.NTSSetParam(Me.oMenu, "Esporta scadenze", "S", "N")
 
-            Me.SOLNONEXScriptExec("InitControls", Me, Nothing)
+            Me.NTSScriptExec("InitControls", Me, Nothing)
 
         Catch Err As System.Exception
             Dim ErrString As String = SytaVan.CLN__STD.GestError(Err, Me, "", Me.oApp.InfoError, Me.oApp.ErrorLogFile, True)

@@ -1,0 +1,34 @@
+-- Demo set of the host's database: two companies with the DocFinance module (ModuliSup 2048)
+-- and one without it.
+INSERT INTO tabditt VALUES ('DEMO1', 'Demo Uno S.r.l.', 0, 2048, 'N', 'N', 'S'),
+                           ('DEMO2', 'Demo Due S.p.A.', 0, 2048 + 1, 'N', 'S', 'N'),
+                           ('DEMO3', 'Demo Tre S.n.c.', 0, 0, 'N', 'N', 'N');
+INSERT INTO tabuser VALUES ('admin', 0), ('mario', 5);
+
+INSERT INTO anagra (codditt, an_conto, an_descr1, an_tipo, an_accperi, an_pariva, an_ultagg) VALUES
+  ('DEMO1', 11010001, 'Rossi Mario S.r.l.', 'C', 'N', '01234567890', '2026-01-10'),
+  ('DEMO1', 11010002, 'Bianchi Costruzioni S.p.A.', 'C', 'N', '09876543210', '2026-11-20'),
+  ('DEMO1', 21010001, 'Verdi Forniture S.r.l.', 'F', 'N', '11223344556', '2026-03-05'),
+  ('DEMO1', 21010002, 'Studio Neri', 'F', 'N', '66554433221', '2026-12-01'),
+  ('DEMO1', 14010001, 'Banca Intesa c/c', 'S', 'N', '', '2025-06-30'),
+  ('DEMO1', 14020001, 'Effetti attivi', 'S', 'N', '', '2025-06-30'),
+  ('DEMO1', 61010001, 'Canoni assistenza', 'S', 'S', '', '2026-02-14'),
+  ('DEMO2', 11010001, 'Gialli Commercio S.r.l.', 'C', 'N', '12312312312', '2026-05-05'),
+  ('DEMO2', 14010001, 'Banca Popolare c/c', 'S', 'N', '', '2025-06-30');
+
+INSERT INTO tabcauc VALUES ('DEMO1', 10, 'Incasso fattura', 'I', 0, 0), ('DEMO1', 20, 'Pagamento fattura', 'P', 0, 0),
+                           ('DEMO1', 30, 'Insoluto', 'N', 0, 0), ('DEMO1', 40, 'Incasso fatt. IVA esig. diff.', 'Q', 0, 0),
+                           ('DEMO2', 10, 'Incasso fattura', 'I', 0, 0);
+INSERT INTO commess VALUES ('DEMO1', 1, 'Commessa cantiere Milano'), ('DEMO1', 2, 'Commessa manutenzione'), ('DEMO2', 1, 'Commessa unica');
+INSERT INTO tabpecg VALUES ('DEMO1', 14020001, 30), ('DEMO2', 0, 0);
+
+INSERT INTO scaden (codditt, sc_conto, sc_controp, sc_datsca, sc_importo, sc_annpar, sc_alfpar, sc_numpar, sc_datdoc, sc_numdoc, sc_tippaga, sc_prov, sc_descr, sc_commeca, sc_iban, sc_mandato, sc_datmand, sc_saldato) VALUES
+  ('DEMO1', 11010001, 14020001, '2027-01-31', 1220.00, 2026, '', 101, '2026-11-30', 101, 'RD', '', 'Fattura 101 rata 1', 1, 'IT60X0542811101000000123456', 'MND-0001', '2025-01-15', 'N'),
+  ('DEMO1', 11010001, 0, '2027-02-28', 610.00, 2026, '', 102, '2026-12-01', 102, 'RB', '', 'Fattura 102', 0, '', '', NULL, 'N'),
+  ('DEMO1', 11010002, 0, '2027-01-15', 2440.00, 2026, 'A', 55, '2026-12-05', 55, 'BB', 'BO', 'Documento 55', 0, '', '', NULL, 'N'),
+  ('DEMO1', 11010002, 0, '2027-03-15', 900.00, 2026, '', 7, '2026-12-10', 7, 'BB', 'OR', 'Ordine 7 acconto', 0, '', '', NULL, 'N'),
+  ('DEMO1', 21010001, 0, '2027-01-20', 3050.00, 2026, '', 880, '2026-11-15', 880, 'BB', '', 'Fattura fornitore 880', 0, '', '', NULL, 'N'),
+  ('DEMO1', 11010002, 0, '2027-02-10', 500.00, 2026, '', 60, '2026-12-06', 60, 'RD', '', 'Fattura 60', 2, '', '', NULL, 'N'),
+  ('DEMO1', 14020001, 0, '2027-01-31', 1220.00, 2026, '', 101, '2026-11-30', 101, 'RB', '', 'Effetto fattura 101', 0, '', '', NULL, 'N'),
+  ('DEMO1', 11010001, 0, '2026-10-31', 300.00, 2026, '', 90, '2026-09-30', 90, 'BB', '', 'Fattura 90', 0, '', '', NULL, 'S'),
+  ('DEMO2', 11010001, 0, '2027-01-31', 100.00, 2026, '', 1, '2026-12-01', 1, 'BB', '', 'Fattura 1', 0, '', '', NULL, 'N');

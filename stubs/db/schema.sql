@@ -1,0 +1,128 @@
+-- Stand-in for the ERP host's database: only the tables and columns that the module and the
+-- host stand-in read or write.
+DROP TABLE IF EXISTS tabditt, tabuser, settbus, anagra, tabcauc, commess, tabpecg, scaden, prinot, saldi CASCADE;
+
+CREATE TABLE tabditt (
+  codditt     varchar(12) PRIMARY KEY,
+  dt_ragsoc   varchar(60) NOT NULL DEFAULT '',
+  dt_moduli   integer NOT NULL DEFAULT 0,
+  dt_modulisup integer NOT NULL DEFAULT 0,   -- 2048: DocFinance bridge
+  dt_gestca   char(1) NOT NULL DEFAULT 'N',  -- analytic accounting, single-entry
+  dt_gestcadc char(1) NOT NULL DEFAULT 'N',  -- analytic accounting, double-entry
+  dt_gestrid  char(1) NOT NULL DEFAULT 'N'   -- RID managed
+);
+
+CREATE TABLE tabuser (
+  opnome    varchar(20) PRIMARY KEY,
+  codgruppo integer NOT NULL DEFAULT 99      -- 0 = administrator
+);
+
+CREATE TABLE settbus (
+  prog     varchar(20) NOT NULL,
+  sezione  varchar(40) NOT NULL,
+  sottosez varchar(40) NOT NULL,
+  chiave   varchar(60) NOT NULL,
+  valore   text NOT NULL DEFAULT '',
+  PRIMARY KEY (prog, sezione, sottosez, chiave)
+);
+
+-- Chart of accounts: an_tipo C customer, F supplier, S general account.
+CREATE TABLE anagra (
+  codditt   varchar(12) NOT NULL,
+  an_conto  integer NOT NULL,
+  an_descr1 varchar(60) NOT NULL DEFAULT '',
+  an_tipo   char(1) NOT NULL DEFAULT 'S',
+  an_accperi char(1) NOT NULL DEFAULT 'N',   -- N, S period, D date, I VAT date, V value date
+  an_pariva varchar(16) NOT NULL DEFAULT '',
+  an_ultagg date NOT NULL DEFAULT CURRENT_DATE,
+  PRIMARY KEY (codditt, an_conto)
+);
+
+CREATE TABLE tabcauc (
+  codditt     varchar(12) NOT NULL,
+  tb_codcauc  integer NOT NULL,
+  tb_descauc  varchar(40) NOT NULL DEFAULT '',
+  tb_tipmov   char(1) NOT NULL DEFAULT ' ',
+  tb_codcacad integer NOT NULL DEFAULT 0,
+  tb_codcacaa integer NOT NULL DEFAULT 0,
+  PRIMARY KEY (codditt, tb_codcauc)
+);
+
+CREATE TABLE commess (
+  codditt   varchar(12) NOT NULL,
+  co_comme  integer NOT NULL,
+  co_descr1 varchar(60) NOT NULL DEFAULT '',
+  PRIMARY KEY (codditt, co_comme)
+);
+
+-- General-ledger customisation.
+CREATE TABLE tabpecg (
+  codditt     varchar(12) PRIMARY KEY,
+  tb_contoeff integer NOT NULL DEFAULT 0,    -- effects account
+  tb_causins  integer NOT NULL DEFAULT 0     -- unpaid-items causale
+);
+
+-- Due dates: sc_prov '' ledger, BO documents, OR orders; sc_tippaga RD RID, RB Ri.Ba., BB transfer.
+CREATE TABLE scaden (
+  codditt    varchar(12) NOT NULL,
+  sc_id      serial PRIMARY KEY,
+  sc_conto   integer NOT NULL,
+  sc_controp integer NOT NULL DEFAULT 0,
+  sc_datsca  date NOT NULL,
+  sc_importo numeric(18,2) NOT NULL,
+  sc_annpar  integer NOT NULL DEFAULT 0,
+  sc_alfpar  varchar(3) NOT NULL DEFAULT '',
+  sc_numpar  integer NOT NULL DEFAULT 0,
+  sc_datdoc  date,
+  sc_numdoc  integer NOT NULL DEFAULT 0,
+  sc_tippaga varchar(2) NOT NULL DEFAULT 'BB',
+  sc_prov    varchar(2) NOT NULL DEFAULT '',
+  sc_descr   varchar(60) NOT NULL DEFAULT '',
+  sc_commeca integer NOT NULL DEFAULT 0,
+  sc_iban    varchar(34) NOT NULL DEFAULT '',
+  sc_mandato varchar(35) NOT NULL DEFAULT '',
+  sc_datmand date,
+  sc_saldato char(1) NOT NULL DEFAULT 'N'
+);
+
+-- Ledger lines.
+CREATE TABLE prinot (
+  codditt    varchar(12) NOT NULL,
+  pn_datreg  date NOT NULL,
+  pn_numreg  integer NOT NULL,
+  pn_riga    integer NOT NULL,
+  pn_causale integer NOT NULL DEFAULT 0,
+  pn_conto   integer NOT NULL,
+  pn_controp integer NOT NULL DEFAULT 0,
+  pn_dare    numeric(18,2) NOT NULL DEFAULT 0,
+  pn_avere   numeric(18,2) NOT NULL DEFAULT 0,
+  pn_descr   varchar(255) NOT NULL DEFAULT '',
+  pn_datdoc  date,
+  pn_numdoc  integer NOT NULL DEFAULT 0,
+  pn_alfdoc  varchar(3) NOT NULL DEFAULT '',
+  pn_annpar  integer NOT NULL DEFAULT 0,
+  pn_alfpar  varchar(3) NOT NULL DEFAULT '',
+  pn_numpar  integer NOT NULL DEFAULT 0,
+  pn_dtvaluta date,
+  pn_datini  date,
+  pn_datfin  date,
+  pn_codvalu integer NOT NULL DEFAULT 0,
+  pn_cambio  numeric(18,6) NOT NULL DEFAULT 0,
+  pn_dareval numeric(18,2) NOT NULL DEFAULT 0,
+  pn_avereval numeric(18,2) NOT NULL DEFAULT 0,
+  pn_escomp  integer NOT NULL DEFAULT 0,
+  pn_opnome  varchar(20) NOT NULL DEFAULT '',
+  pn_ultagg  timestamp NOT NULL DEFAULT now(),
+  pn_stampato char(1) NOT NULL DEFAULT 'N',
+  PRIMARY KEY (codditt, pn_datreg, pn_numreg, pn_riga)
+);
+
+-- Account balances by year.
+CREATE TABLE saldi (
+  codditt  varchar(12) NOT NULL,
+  sa_conto integer NOT NULL,
+  sa_anno  integer NOT NULL,
+  sa_dare  numeric(18,2) NOT NULL DEFAULT 0,
+  sa_avere numeric(18,2) NOT NULL DEFAULT 0,
+  PRIMARY KEY (codditt, sa_conto, sa_anno)
+);
