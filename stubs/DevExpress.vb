@@ -140,10 +140,6 @@ Namespace DevExpress.XtraEditors.Repository
             End Get
             Set(ByVal value As DevExpress.XtraEditors.Controls.CheckStyles)
                 eCheckStyle = value
-                If TypeOf oOwner Is CheckBox Then
-                    CType(oOwner, CheckBox).Appearance = Windows.Forms.Appearance.Normal
-                    CType(oOwner, CheckBox).AutoCheck = (value <> DevExpress.XtraEditors.Controls.CheckStyles.Radio)
-                End If
             End Set
         End Property
 
@@ -211,7 +207,7 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
-        Private ReadOnly Property IsRadio As Boolean
+        Public Overridable ReadOnly Property IsRadio As Boolean
             Get
                 Return Properties.CheckStyle = DevExpress.XtraEditors.Controls.CheckStyles.Radio
             End Get
@@ -220,7 +216,10 @@ Namespace DevExpress.XtraEditors
         ' A radio editor is checked by a click and never unchecked by one; checking it unchecks the
         ' other radio editors of the same container.
         Protected Overrides Sub OnClick(ByVal e As EventArgs)
-            If IsRadio AndAlso Not Checked Then Checked = True
+            If IsRadio Then
+                AutoCheck = False
+                Checked = True
+            End If
             MyBase.OnClick(e)
         End Sub
 

@@ -118,9 +118,12 @@ Namespace SytaVan
         Inherits CheckEdit
         Public Property NTSCheckValue As String = "S"
         Public Property NTSCaption As String = ""
-        Public Sub New()
-            Properties.CheckStyle = DevExpress.XtraEditors.Controls.CheckStyles.Radio
-        End Sub
+        ''' <summary>A radio button whatever the designer's CheckStyle.</summary>
+        Public Overrides ReadOnly Property IsRadio As Boolean
+            Get
+                Return True
+            End Get
+        End Property
         Public Sub NTSSetParam(ByVal oMenu As CLE__MENU, ByVal strCaption As String, ByVal strCheck As String)
             NTSCaption = strCaption
             NTSCheckValue = strCheck
