@@ -212,22 +212,231 @@ Public Class CLETXIEDF
         End Try
     End Function
 
+    ' Incassi/pagamenti (RITCOGE): ditta DocFinance;tipo (I incasso, P pagamento);data registrazione;
+    '   conto cliente/fornitore;conto banca;importo;causale;anno partita;serie partita;numero partita;
+    '   data documento;numero documento;data valuta;descrizione;codice valuta;cambio;importo in valuta
+    Public Const ERR_SCADENZA As String = "errore - scadenza non rilevata"
+    Private lstSalvate As New List(Of Object())
+
+    ''' <summary>False when any record of strFileName carries another company's DocFinance code.</summary>
     Public Overridable Function CheckDittaFile() As Boolean
+        LeggiOpzioni()
+        For Each strRiga As String In File.ReadAllLines(strFileName)
+            If strRiga.Trim <> "" AndAlso strRiga.Split(SEP(0))(0).Trim <> strDittaDocFinance Then Return False
+        Next
+        Return True
     End Function
+
+    Private Shared Function Tabella(ByVal ds As DataSet, ByVal strNome As String, ByVal strColonne As String) As DataTable
+        Dim dt As DataTable = ds.Tables.Add(strNome)
+        For Each strCol As String In strColonne.Split(","c)
+            Dim v() As String = strCol.Trim.Split(":"c)
+            dt.Columns.Add(v(0), If(v.Length = 1, GetType(String), If(v(1) = "d", GetType(Date), If(v(1) = "n", GetType(Decimal), GetType(Integer)))))
+        Next
+        Return dt
+    End Function
+
+    ''' <summary>Reads strFileName into ds: each record one registration of two lines (customer or
+    ''' supplier, bank), with the open due date that it settles.</summary>
     Public Overridable Function ImportaIncassiPagamenti(ByVal strDitta As String, ByRef ds As DataSet, ByVal bStampa As Boolean) As Boolean
+        Dim dtPn, dtSaldi, dt As DataTable
+        Dim dicNumreg As New Dictionary(Of Integer, Integer)
+        Dim lstScad As New List(Of Integer)
+        Try
+            strDittaCorrente = strDitta
+            LeggiOpzioni()
+            ds = New DataSet
+            dtPn = Tabella(ds, "PRINOT", "codditt, pn_datreg:d, pn_numreg:i, pn_riga:i, pn_causale:i, pn_descauc, pn_conto:i, xx_conto, pn_controp:i, xx_controp, " &
+                           "pn_dare:n, pn_avere:n, pn_dareval:n, pn_avereval:n, pn_codvalu:i, pn_cambio:n, pn_importo:n, pn_darave, pn_descr, pn_datdoc:d, " &
+                           "pn_numdoc:i, pn_alfdoc, pn_annpar:i, pn_alfpar, pn_numpar:i, pn_dtvaluta:d, pn_datini:d, pn_datfin:d, pn_dtcomiva:d, pn_escomp:i, " &
+                           "pn_numpro:i, pn_opnome, pn_ultagg:d, xx_accperi, xx_errore, xx_flci, xx_flagritenuta, xx_flagnotula, xx_spezzascad, " &
+                           "xx_creascadenza, xx_ivadifferita, pn_ieddatregr:d, pn_iednumregr:i, pn_iedrigaregr:i, xx_codcacad:i, xx_codcacaa:i, xx_scadid:i")
+            Tabella(ds, "PAGCOMP", "rtp_datreg:d, rtp_numreg:i, rtp_riga:i, rtp_progr:i")
+            Tabella(ds, "RITENUT", "rt_datreg:d, rt_numreg:i, rt_riga:i, rt_importo:n")
+            For Each strTab As String In {"PRIANA", "PRIANAFULL"}
+                Tabella(ds, strTab, "pa_datreg:d, pa_numreg:i, pa_riga:i, pa_codcena:i, pa_importo:n, pa_datini:d, pa_datfin:d")
+            Next
+            For Each strTab As String In {"PRIANA2", "PRIANA2FULL"}
+                Tabella(ds, strTab, "pa2_datreg:d, pa2_numreg:i, pa2_riga:i, pa2_codcena:i, pa2_importo:n, pa2_datini:d, pa2_datfin:d")
+            Next
+            dtSaldi = Tabella(ds, "SALDI", "rx_datreg:d, rx_numreg:i, rx_conto:i, rx_anno:i, rx_dare:n, rx_avere:n")
+            For Each strRiga As String In File.ReadAllLines(strFileName)
+                If strRiga.Trim = "" Then Continue For
+                Dim v() As String = (strRiga & New String(SEP(0), 16)).Split(SEP(0))
+                Dim dDatreg As Date = NTSCDate(v(2))
+                Dim nAnno As Integer = dDatreg.Year
+                If Not dicNumreg.ContainsKey(nAnno) Then
+                    dicNumreg(nAnno) = NTSCInt(HostDb.Query("SELECT COALESCE(MAX(pn_numreg), 0) FROM prinot WHERE codditt=@p0 AND EXTRACT(YEAR FROM pn_datreg)=@p1", strDitta, nAnno).Rows(0)(0))
+                End If
+                dicNumreg(nAnno) += 1
+                Dim bIncasso As Boolean = v(1).Trim.ToUpper = "I"
+                Dim dImporto As Decimal = NTSCDec(v(5).Replace(".", ","))
+                Dim nConti() As Integer = {NTSCInt(v(3)), NTSCInt(v(4))}
+                Dim strErrore As String = ""
+                dt = HostDb.Query("SELECT tb_descauc FROM tabcauc WHERE codditt=@p0 AND tb_codcauc=@p1", strDitta, NTSCInt(v(6)))
+                Dim strDescauc As String = If(dt.Rows.Count > 0, NTSCStr(dt.Rows(0)(0)), "")
+                If dt.Rows.Count = 0 Then strErrore = "errore - causale inesistente"
+                For nRiga As Integer = 1 To 2
+                    Dim dr As DataRow = dtPn.NewRow
+                    Dim nConto As Integer = nConti(nRiga - 1), nControp As Integer = nConti(2 - nRiga)
+                    ' Riga 1 cliente/fornitore, riga 2 banca: l'incasso va in avere al cliente, il pagamento in dare al fornitore
+                    Dim bDare As Boolean = (nRiga = 1) <> bIncasso
+                    dr!codditt = strDitta : dr!pn_datreg = dDatreg : dr!pn_numreg = dicNumreg(nAnno) : dr!pn_riga = nRiga
+                    dr!pn_causale = NTSCInt(v(6)) : dr!pn_descauc = strDescauc : dr!pn_conto = nConto : dr!pn_controp = nControp
+                    dr!pn_importo = dImporto : dr!pn_darave = If(bDare, "D", "A")
+                    dr!pn_dare = If(bDare, dImporto, 0D) : dr!pn_avere = If(bDare, 0D, dImporto)
+                    dr!pn_codvalu = NTSCInt(v(14)) : dr!pn_cambio = NTSCDec(v(15).Replace(".", ","))
+                    dr!pn_dareval = If(bDare, NTSCDec(v(16).Replace(".", ",")), 0D) : dr!pn_avereval = If(bDare, 0D, NTSCDec(v(16).Replace(".", ",")))
+                    dr!pn_descr = v(13).Trim : dr!pn_numdoc = NTSCInt(v(11)) : dr!pn_alfdoc = "" : dr!pn_numpro = 0
+                    If v(10).Trim <> "" Then dr!pn_datdoc = NTSCDate(v(10))
+                    If v(12).Trim <> "" Then dr!pn_dtvaluta = NTSCDate(v(12))
+                    dr!pn_annpar = If(nRiga = 1, NTSCInt(v(7)), 0) : dr!pn_alfpar = If(nRiga = 1, v(8).Trim, "") : dr!pn_numpar = If(nRiga = 1, NTSCInt(v(9)), 0)
+                    dr!pn_escomp = nAnno : dr!pn_opnome = oApp.User.Nome : dr!pn_ultagg = Now
+                    dr!xx_flci = " " : dr!xx_flagritenuta = " " : dr!xx_flagnotula = " " : dr!xx_spezzascad = "N" : dr!xx_creascadenza = "N" : dr!xx_ivadifferita = "N"
+                    dr!pn_iednumregr = 0 : dr!pn_iedrigaregr = 0 : dr!xx_codcacad = 0 : dr!xx_codcacaa = 0 : dr!xx_scadid = 0
+                    dt = HostDb.Query("SELECT an_descr1, an_accperi FROM anagra WHERE codditt=@p0 AND an_conto=@p1", strDitta, nConto)
+                    dr!xx_accperi = If(dt.Rows.Count > 0, NTSCStr(dt.Rows(0)!an_accperi), "N")
+                    dr!xx_conto = If(dt.Rows.Count > 0, NTSCStr(dt.Rows(0)!an_descr1), "")
+                    dt = HostDb.Query("SELECT an_descr1 FROM anagra WHERE codditt=@p0 AND an_conto=@p1", strDitta, nControp)
+                    dr!xx_controp = If(dt.Rows.Count > 0, NTSCStr(dt.Rows(0)(0)), "")
+                    ' Date di competenza che il conto richiede
+                    Select Case NTSCStr(dr!xx_accperi)
+                        Case "D" : dr!pn_datini = dDatreg : dr!pn_datfin = dDatreg
+                        Case "I" : dr!pn_dtcomiva = dDatreg
+                    End Select
+                    If NTSCStr(dr!xx_conto) = "" Then
+                        dr!xx_errore = "errore - conto |" & nConto & "| inesistente"
+                    ElseIf nRiga = 1 AndAlso strErrore = "" Then
+                        ' Scadenza aperta saldata dal movimento, per partita
+                        dt = HostDb.Query("SELECT sc_id, sc_importo FROM scaden WHERE codditt=@p0 AND sc_conto=@p1 AND sc_annpar=@p2 AND sc_alfpar=@p3 AND sc_numpar=@p4 " &
+                                          "AND sc_saldato='N' ORDER BY sc_datsca, sc_id", strDitta, nConto, NTSCInt(v(7)), v(8).Trim, NTSCInt(v(9)))
+                        Dim drScad As DataRow = Array.Find(dt.Select(), Function(r) Not lstScad.Contains(NTSCInt(r!sc_id)))
+                        If drScad Is Nothing Then
+                            dr!xx_errore = ERR_SCADENZA
+                        Else
+                            lstScad.Add(NTSCInt(drScad!sc_id))
+                            dr!xx_scadid = drScad!sc_id
+                            dr!xx_spezzascad = If(dImporto < NTSCDec(drScad!sc_importo), "S", "N")
+                            dr!xx_errore = ""
+                        End If
+                    Else
+                        dr!xx_errore = If(nRiga = 1, strErrore, "")
+                    End If
+                    dtPn.Rows.Add(dr)
+                    dtSaldi.Rows.Add(dDatreg, dr!pn_numreg, nConto, nAnno, dr!pn_dare, dr!pn_avere)
+                Next
+            Next
+            ds.AcceptChanges()
+            Return True
+        Catch ex As Exception
+            GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+            Return False
+        End Try
     End Function
+
+    ''' <summary>Records the journal print on the registrations just saved.</summary>
     Public Overridable Sub AggiornaOperatDopoStampa()
+        Try
+            Using cn As Common.DbConnection = OpenConnection()
+                For Each vReg As Object() In lstSalvate
+                    HostDb.Execute(cn, Nothing, "UPDATE prinot SET pn_stampato='S' WHERE codditt=@p0 AND pn_datreg=@p1 AND pn_numreg=@p2", vReg)
+                Next
+            End Using
+        Catch ex As Exception
+            GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        End Try
     End Sub
+
+    ''' <summary>In one transaction: the registrations without errors into the ledger, their due dates
+    ''' closed or reduced, the balances updated. False, with nothing written, when anything fails.</summary>
     Public Overridable Function SalvaDatiImportati(ByVal strDitta As String, ByRef ds As DataSet) As Boolean
+        Dim cn As Common.DbConnection = Nothing
+        Dim tr As Common.DbTransaction = Nothing
+        Dim lstReg As New List(Of Object())
+        Try
+            Dim dtPn As DataTable = ds.Tables("PRINOT")
+            Dim lstErr As New List(Of String)
+            For Each dr As DataRow In dtPn.Rows
+                If NTSCStr(dr!xx_errore).Trim <> "" Then lstErr.Add(NTSCStr(dr!pn_datreg) & "|" & NTSCStr(dr!pn_numreg))
+            Next
+            cn = OpenConnection()
+            tr = cn.BeginTransaction()
+            For Each dr As DataRow In dtPn.Rows
+                If lstErr.Contains(NTSCStr(dr!pn_datreg) & "|" & NTSCStr(dr!pn_numreg)) Then Continue For
+                If NTSCInt(dr!pn_riga) = 1 Then lstReg.Add({strDitta, dr!pn_datreg, dr!pn_numreg})
+                HostDb.Execute(cn, tr, "INSERT INTO prinot (codditt, pn_datreg, pn_numreg, pn_riga, pn_causale, pn_conto, pn_controp, pn_dare, pn_avere, pn_descr, " &
+                               "pn_datdoc, pn_numdoc, pn_alfdoc, pn_annpar, pn_alfpar, pn_numpar, pn_dtvaluta, pn_datini, pn_datfin, pn_codvalu, pn_cambio, " &
+                               "pn_dareval, pn_avereval, pn_escomp, pn_opnome, pn_ultagg) VALUES (@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7,@p8,@p9,@p10,@p11,@p12,@p13,@p14," &
+                               "@p15,@p16,@p17,@p18,@p19,@p20,@p21,@p22,@p23,@p24,@p25)", strDitta, dr!pn_datreg, dr!pn_numreg, dr!pn_riga, dr!pn_causale,
+                               dr!pn_conto, dr!pn_controp, dr!pn_dare, dr!pn_avere, dr!pn_descr, dr!pn_datdoc, dr!pn_numdoc, dr!pn_alfdoc, dr!pn_annpar,
+                               dr!pn_alfpar, dr!pn_numpar, dr!pn_dtvaluta, dr!pn_datini, dr!pn_datfin, dr!pn_codvalu, dr!pn_cambio, dr!pn_dareval,
+                               dr!pn_avereval, dr!pn_escomp, dr!pn_opnome, dr!pn_ultagg)
+                If NTSCInt(dr!xx_scadid) <> 0 Then
+                    If NTSCStr(dr!xx_spezzascad) = "S" Then
+                        HostDb.Execute(cn, tr, "UPDATE scaden SET sc_importo = sc_importo - @p0 WHERE sc_id=@p1", dr!pn_importo, dr!xx_scadid)
+                    Else
+                        HostDb.Execute(cn, tr, "UPDATE scaden SET sc_saldato='S' WHERE sc_id=@p0", dr!xx_scadid)
+                    End If
+                End If
+            Next
+            For Each dr As DataRow In ds.Tables("SALDI").Rows
+                If lstErr.Contains(NTSCStr(dr!rx_datreg) & "|" & NTSCStr(dr!rx_numreg)) Then Continue For
+                HostDb.Execute(cn, tr, "INSERT INTO saldi (codditt, sa_conto, sa_anno, sa_dare, sa_avere) VALUES (@p0,@p1,@p2,@p3,@p4) ON CONFLICT (codditt, sa_conto, sa_anno) " &
+                               "DO UPDATE SET sa_dare = saldi.sa_dare + EXCLUDED.sa_dare, sa_avere = saldi.sa_avere + EXCLUDED.sa_avere", strDitta, dr!rx_conto, dr!rx_anno, dr!rx_dare, dr!rx_avere)
+            Next
+            tr.Commit()
+            lstSalvate = lstReg
+            Return True
+        Catch ex As Exception
+            If tr IsNot Nothing Then tr.Rollback()
+            GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+            Return False
+        Finally
+            If cn IsNot Nothing Then cn.Dispose()
+        End Try
     End Function
+
+    ''' <summary>The dates that the line's accrual mode asks for are there and in order.</summary>
     Public Overridable Function ControllaDateCompEconomica(ByVal dr As DataRow) As Boolean
+        Select Case NTSCStr(dr!xx_accperi).Trim
+            Case "S" : Return Not IsDBNull(dr!pn_datini) AndAlso Not IsDBNull(dr!pn_datfin) AndAlso NTSCDate(dr!pn_datini) <= NTSCDate(dr!pn_datfin)
+            Case "D" : Return Not IsDBNull(dr!pn_datini)
+            Case "I" : Return Not IsDBNull(dr!pn_dtcomiva)
+            Case Else : Return True
+        End Select
     End Function
+
+    Private Function DettaglioCA(ByVal dr As DataRow) As DataRow()
+        Dim strP As String = If(bCa2, "pa2_", "pa_")
+        Return dr.Table.DataSet.Tables(If(bCa2, "PRIANA2FULL", "PRIANAFULL")).Select(strP & "datreg = " & CDataSQL(dr!pn_datreg) & " AND " & strP & "numreg = " & NTSCInt(dr!pn_numreg) & " AND " & strP & "riga = " & NTSCInt(dr!pn_riga))
+    End Function
+
+    ''' <summary>A line that requires analytic detail has it.</summary>
     Public Overridable Function ControllaSeRigaConCADCCompilata(ByVal dr As DataRow) As Boolean
+        If NTSCStr(dr!xx_flci).Trim = "" Then Return True
+        Return DettaglioCA(dr).Length > 0
     End Function
+
+    ''' <summary>The line's analytic detail adds up to its amount.</summary>
     Public Overridable Function ControllaImportoFraCgCa(ByVal dr As DataRow) As Boolean
+        If NTSCStr(dr!xx_flci).Trim = "" Then Return True
+        Dim d As Decimal = 0
+        For Each drCa As DataRow In DettaglioCA(dr)
+            d += NTSCDec(drCa(If(bCa2, "pa2_importo", "pa_importo")))
+        Next
+        Return d = NTSCDec(dr!pn_importo)
     End Function
+
+    ''' <summary>The detail's competence dates are the line's.</summary>
     Public Overridable Function ControllaDateCompentenzaSeUgualiFraCgCa(ByVal dr As DataRow) As Boolean
+        If NTSCStr(dr!xx_flci).Trim = "" Then Return True
+        Dim strP As String = If(bCa2, "pa2_", "pa_")
+        For Each drCa As DataRow In DettaglioCA(dr)
+            If NTSCStr(drCa(strP & "datini")) <> NTSCStr(dr!pn_datini) OrElse NTSCStr(drCa(strP & "datfin")) <> NTSCStr(dr!pn_datfin) Then Return False
+        Next
+        Return True
     End Function
+
     Public Overridable Sub RitenutePag(ByVal nConto As Integer, ByVal strDesConto As String, ByVal nTipo As Integer, ByVal nRiga As Integer, ByVal dImporto As Decimal,
                                       ByVal strDarave As String, ByVal bNotaCred As Boolean, ByVal dr As DataRow, ByVal b1 As Boolean, ByVal b2 As Boolean,
                                       ByVal strDatreg As String, ByVal nNumreg As Integer, ByVal str As String)

@@ -73,13 +73,13 @@ Public Class EsportazioniTests
         frm.ckBO.Checked = False
         frm.ckOR.Checked = False
         Dim vRighe() As String = EsportaScadenze()
-        Assert.Equal(4, vRighe.Length)
+        Assert.Equal(5, vRighe.Length)
         Assert.Contains("DEMO1;C;11010001;Rossi Mario S.r.l.;31/01/2027;1220.00;2026;;101;30/11/2026;101;RD;;;;;;", vRighe)
         frm.ckBO.Checked = True
-        Assert.Equal(5, EsportaScadenze().Length)
+        Assert.Equal(6, EsportaScadenze().Length)
         frm.ckOR.Checked = True
         vRighe = EsportaScadenze()
-        Assert.Equal(6, vRighe.Length)
+        Assert.Equal(7, vRighe.Length)
         Assert.Contains(vRighe, Function(r) r.Contains(";OR;"))
         Assert.Equal("", frm.oCleIedf.strLogIedf)
         frm.Close()
@@ -90,12 +90,12 @@ Public Class EsportazioniTests
         Opzione("ExportAncheContoEffetti", "SiTABPECG")
         Opzione("ExportAncheContoEffettiNote", "Effetti in portafoglio")
         Dim vRighe() As String = EsportaScadenze()
-        Assert.Equal(5, vRighe.Length)
+        Assert.Equal(6, vRighe.Length)
         Assert.Contains("DEMO1;E;14020001;Effetti attivi;31/01/2027;1220.00;2026;;101;30/11/2026;101;RB;;Effetti in portafoglio;;;;", vRighe)
         Opzione("ExportAncheContoEffetti", "SiSCADEN")
         Assert.Equal(vRighe, EsportaScadenze())
         Opzione("ExportAncheContoEffetti", "No")
-        Assert.Equal(4, EsportaScadenze().Length)
+        Assert.Equal(5, EsportaScadenze().Length)
         frm.Close()
     End Sub
 
@@ -105,7 +105,7 @@ Public Class EsportazioniTests
         Opzione("RiportaDescrScadenSuNote", "-1")
         Opzione("EsportaNumCommessa", "-1")
         Dim vRighe() As String = EsportaScadenze()
-        Assert.Equal(3, vRighe.Length)
+        Assert.Equal(4, vRighe.Length)
         Assert.Contains("DEMO1;C;11010001;Rossi Mario S.r.l.;31/01/2027;1220.00;2026;;101;30/11/2026;101;RD;;Fattura 101 rata 1;IT60X0542811101000000123456;MND-0001;15/01/2025;1", vRighe)
         Assert.Contains("conto 11010002 partita 2026//60 non esportata", frm.oCleIedf.strLogIedf)
         Assert.Contains("con segnalazioni", Log(oApp))
@@ -162,6 +162,6 @@ Public Class EsportazioniTests
         Dim frmB As FRMTXIEDF = Apri(oBatch)
         Assert.False(frmB.Visible)
         Assert.Equal(7, File.ReadAllLines(strPdc).Length)
-        Assert.Equal(5, File.ReadAllLines(strSca).Length)
+        Assert.Equal(6, File.ReadAllLines(strSca).Length)
     End Sub
 End Class

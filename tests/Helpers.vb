@@ -5,7 +5,16 @@ Public Module Helpers
     Public ReadOnly Property Cartella As String = Path.Combine(Path.GetTempPath(), "sytavan-tests")
 
     ''' <summary>Reloads the host's schema and demo set, and empties the working folder.</summary>
+    Private ReadOnly lstTimer As New List(Of Timer)
+    ''' <summary>The error that an answer to a window raised, if any.</summary>
+    Public ErroreRisposta As Exception
+
     Public Sub Reset()
+        For Each tm As Timer In lstTimer
+            tm.Dispose()
+        Next
+        lstTimer.Clear()
+        ErroreRisposta = Nothing
         Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("it-IT")
         Dim strDir As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "db")
         Using cn As Common.DbConnection = HostDb.OpenConnection()
@@ -32,11 +41,17 @@ Public Module Helpers
                                     If TypeOf f Is T AndAlso f.Visible AndAlso f.Modal Then
                                         tm.Stop()
                                         tm.Dispose()
-                                        azione(CType(f, T))
+                                        Try
+                                            azione(CType(f, T))
+                                        Catch ex As Exception
+                                            ErroreRisposta = ex
+                                            f.Close()
+                                        End Try
                                         Exit For
                                     End If
                                 Next
                             End Sub
+        lstTimer.Add(tm)
         tm.Start()
     End Sub
 
