@@ -292,7 +292,7 @@ Public Class CLETXIEDF
                     If v(12).Trim <> "" Then dr!pn_dtvaluta = NTSCDate(v(12))
                     dr!pn_annpar = If(nRiga = 1, NTSCInt(v(7)), 0) : dr!pn_alfpar = If(nRiga = 1, v(8).Trim, "") : dr!pn_numpar = If(nRiga = 1, NTSCInt(v(9)), 0)
                     dr!pn_escomp = nAnno : dr!pn_opnome = oApp.User.Nome : dr!pn_ultagg = Now
-                    dr!xx_flci = " " : dr!xx_flagritenuta = " " : dr!xx_flagnotula = " " : dr!xx_spezzascad = "N" : dr!xx_creascadenza = "N" : dr!xx_ivadifferita = "N"
+                    dr!xx_flci = " " : dr!xx_flagritenuta = " " : dr!xx_flagnotula = " " : dr!xx_spezzascad = "N" : dr!xx_creascadenza = "N" : dr!xx_ivadifferita = " "
                     dr!pn_iednumregr = 0 : dr!pn_iedrigaregr = 0 : dr!xx_codcacad = 0 : dr!xx_codcacaa = 0 : dr!xx_scadid = 0
                     dt = HostDb.Query("SELECT an_descr1, an_accperi FROM anagra WHERE codditt=@p0 AND an_conto=@p1", strDitta, nConto)
                     dr!xx_accperi = If(dt.Rows.Count > 0, NTSCStr(dt.Rows(0)!an_accperi), "N")
