@@ -254,10 +254,10 @@ Public Class CLETXIEDF
             Tabella(ds, "PAGCOMP", "rtp_datreg:d, rtp_numreg:i, rtp_riga:i, rtp_progr:i")
             Tabella(ds, "RITENUT", "rt_datreg:d, rt_numreg:i, rt_riga:i, rt_importo:n")
             For Each strTab As String In {"PRIANA", "PRIANAFULL"}
-                Tabella(ds, strTab, "pa_datreg:d, pa_numreg:i, pa_riga:i, pa_codcena:i, pa_importo:n, pa_datini:d, pa_datfin:d")
+                Tabella(ds, strTab, "pa_datreg:d, pa_numreg:i, pa_riga:i, pa_codcena:i, pa_importo:n, pa_datini:d, pa_datfin:d, pa_commeca:i")
             Next
             For Each strTab As String In {"PRIANA2", "PRIANA2FULL"}
-                Tabella(ds, strTab, "pa2_datreg:d, pa2_numreg:i, pa2_riga:i, pa2_codcena:i, pa2_importo:n, pa2_datini:d, pa2_datfin:d")
+                Tabella(ds, strTab, "pa2_datreg:d, pa2_numreg:i, pa2_riga:i, pa2_codcena:i, pa2_importo:n, pa2_datini:d, pa2_datfin:d, pa2_commeca:i")
             Next
             dtSaldi = Tabella(ds, "SALDI", "rx_datreg:d, rx_numreg:i, rx_conto:i, rx_anno:i, rx_dare:n, rx_avere:n")
             For Each strRiga As String In File.ReadAllLines(strFileName)
@@ -294,7 +294,10 @@ Public Class CLETXIEDF
                     dr!pn_escomp = nAnno : dr!pn_opnome = oApp.User.Nome : dr!pn_ultagg = Now
                     dr!xx_flci = " " : dr!xx_flagritenuta = " " : dr!xx_flagnotula = " " : dr!xx_spezzascad = "N" : dr!xx_creascadenza = "N" : dr!xx_ivadifferita = " "
                     dr!pn_iednumregr = 0 : dr!pn_iedrigaregr = 0 : dr!xx_codcacad = 0 : dr!xx_codcacaa = 0 : dr!xx_scadid = 0
-                    dt = HostDb.Query("SELECT an_descr1, an_accperi FROM anagra WHERE codditt=@p0 AND an_conto=@p1", strDitta, nConto)
+                    dt = HostDb.Query("SELECT an_descr1, an_accperi, an_flci, an_codcacad, an_codcacaa FROM anagra WHERE codditt=@p0 AND an_conto=@p1", strDitta, nConto)
+                    If (bCa Or bCa2) AndAlso dt.Rows.Count > 0 AndAlso NTSCStr(dt.Rows(0)!an_flci) = "S" Then
+                        dr!xx_flci = "1" : dr!xx_codcacad = dt.Rows(0)!an_codcacad : dr!xx_codcacaa = dt.Rows(0)!an_codcacaa
+                    End If
                     dr!xx_accperi = If(dt.Rows.Count > 0, NTSCStr(dt.Rows(0)!an_accperi), "N")
                     dr!xx_conto = If(dt.Rows.Count > 0, NTSCStr(dt.Rows(0)!an_descr1), "")
                     dt = HostDb.Query("SELECT an_descr1 FROM anagra WHERE codditt=@p0 AND an_conto=@p1", strDitta, nControp)
@@ -323,6 +326,7 @@ Public Class CLETXIEDF
                         dr!xx_errore = If(nRiga = 1, strErrore, "")
                     End If
                     dtPn.Rows.Add(dr)
+                    If NTSCStr(dr!xx_flci) = "1" Then RipartizioneCA(dr)
                     dtSaldi.Rows.Add(dDatreg, dr!pn_numreg, nConto, nAnno, dr!pn_dare, dr!pn_avere)
                 Next
             Next
@@ -333,6 +337,25 @@ Public Class CLETXIEDF
             Return False
         End Try
     End Function
+
+    ''' <summary>The line's analytic detail from its account's allocation (the options' job number where
+    ''' the allocation names none); none when the account has no allocation.</summary>
+    Private Sub RipartizioneCA(ByVal dr As DataRow)
+        Dim strP As String = If(bCa2, "pa2_", "pa_")
+        Dim dtCa As DataTable = dr.Table.DataSet.Tables(If(bCa2, "PRIANA2FULL", "PRIANAFULL"))
+        Dim dtRip As DataTable = HostDb.Query("SELECT rc_codcena, rc_perc, rc_commeca FROM ripca WHERE codditt=@p0 AND rc_conto=@p1 ORDER BY rc_codcena", dr!codditt, dr!pn_conto)
+        Dim dResto As Decimal = NTSCDec(dr!pn_importo)
+        For i As Integer = 0 To dtRip.Rows.Count - 1
+            Dim drCa As DataRow = dtCa.NewRow
+            Dim dQuota As Decimal = If(i = dtRip.Rows.Count - 1, dResto, Math.Round(NTSCDec(dr!pn_importo) * NTSCDec(dtRip.Rows(i)!rc_perc) / 100, 2))
+            dResto -= dQuota
+            drCa(strP & "datreg") = dr!pn_datreg : drCa(strP & "numreg") = dr!pn_numreg : drCa(strP & "riga") = dr!pn_riga
+            drCa(strP & "codcena") = dtRip.Rows(i)!rc_codcena : drCa(strP & "importo") = dQuota
+            drCa(strP & "datini") = dr!pn_datini : drCa(strP & "datfin") = dr!pn_datfin
+            drCa(strP & "commeca") = If(NTSCInt(dtRip.Rows(i)!rc_commeca) <> 0, dtRip.Rows(i)!rc_commeca, nCommessaAutoCA)
+            dtCa.Rows.Add(drCa)
+        Next
+    End Sub
 
     ''' <summary>Records the journal print on the registrations just saved.</summary>
     Public Overridable Sub AggiornaOperatDopoStampa()
@@ -378,6 +401,13 @@ Public Class CLETXIEDF
                         HostDb.Execute(cn, tr, "UPDATE scaden SET sc_saldato='S' WHERE sc_id=@p0", dr!xx_scadid)
                     End If
                 End If
+            Next
+            Dim strP As String = If(bCa2, "pa2_", "pa_")
+            For Each drCa As DataRow In ds.Tables(If(bCa2, "PRIANA2FULL", "PRIANAFULL")).Rows
+                If lstErr.Contains(NTSCStr(drCa(strP & "datreg")) & "|" & NTSCStr(drCa(strP & "numreg"))) Then Continue For
+                HostDb.Execute(cn, tr, "INSERT INTO priana (codditt, pa_datreg, pa_numreg, pa_riga, pa_codcena, pa_importo, pa_datini, pa_datfin, pa_commeca, pa_doppia) " &
+                               "VALUES (@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7,@p8,@p9)", strDitta, drCa(strP & "datreg"), drCa(strP & "numreg"), drCa(strP & "riga"),
+                               NTSCInt(drCa(strP & "codcena")), NTSCDec(drCa(strP & "importo")), drCa(strP & "datini"), drCa(strP & "datfin"), NTSCInt(drCa(strP & "commeca")), If(bCa2, "S", "N"))
             Next
             For Each dr As DataRow In ds.Tables("SALDI").Rows
                 If lstErr.Contains(NTSCStr(dr!rx_datreg) & "|" & NTSCStr(dr!rx_numreg)) Then Continue For

@@ -1,6 +1,6 @@
 -- Demo set of the host's database: two companies with the DocFinance module (ModuliSup 2048)
 -- and one without it.
-INSERT INTO tabditt VALUES ('DEMO1', 'Demo Uno S.r.l.', 0, 2048, 'N', 'N', 'S'),
+INSERT INTO tabditt VALUES ('DEMO1', 'Demo Uno S.r.l.', 0, 2048, 'S', 'N', 'S'),
                            ('DEMO2', 'Demo Due S.p.A.', 0, 2048 + 1, 'N', 'S', 'N'),
                            ('DEMO3', 'Demo Tre S.n.c.', 0, 0, 'N', 'N', 'N');
 INSERT INTO tabuser VALUES ('admin', 0), ('mario', 5);
@@ -14,7 +14,11 @@ INSERT INTO anagra (codditt, an_conto, an_descr1, an_tipo, an_accperi, an_pariva
   ('DEMO1', 14020001, 'Effetti attivi', 'S', 'N', '', '2025-06-30'),
   ('DEMO1', 61010001, 'Canoni assistenza', 'S', 'S', '', '2026-02-14'),
   ('DEMO2', 11010001, 'Gialli Commercio S.r.l.', 'C', 'N', '12312312312', '2026-05-05'),
-  ('DEMO2', 14010001, 'Banca Popolare c/c', 'S', 'N', '', '2025-06-30');
+  ('DEMO2', 14010001, 'Banca Popolare c/c', 'S', 'N', '', '2025-06-30'),
+  ('DEMO2', 61010001, 'Canoni di locazione', 'S', 'N', '', '2025-06-30'),
+  ('DEMO2', 62010001, 'Consulenze', 'S', 'N', '', '2025-06-30');
+UPDATE anagra SET an_flci = 'S', an_codcacad = 5 WHERE codditt = 'DEMO2' AND an_conto IN (61010001, 62010001);
+INSERT INTO ripca VALUES ('DEMO2', 61010001, 100, 60, 0), ('DEMO2', 61010001, 200, 40, 1);
 
 INSERT INTO tabcauc VALUES ('DEMO1', 10, 'Incasso fattura', 'I', 0, 0), ('DEMO1', 20, 'Pagamento fattura', 'P', 0, 0),
                            ('DEMO1', 30, 'Insoluto', 'N', 0, 0), ('DEMO1', 40, 'Incasso fatt. IVA esig. diff.', 'Q', 0, 0),
@@ -32,4 +36,6 @@ INSERT INTO scaden (codditt, sc_conto, sc_controp, sc_datsca, sc_importo, sc_ann
   ('DEMO1', 14020001, 0, '2027-01-31', 1220.00, 2026, '', 101, '2026-11-30', 101, 'RB', '', 'Effetto fattura 101', 0, '', '', NULL, 'N'),
   ('DEMO1', 21010002, 0, '2027-01-10', 200.00, 2026, '', 12, '2026-12-01', 12, 'BB', '', 'Parcella 12', 0, '', '', NULL, 'N'),
   ('DEMO1', 11010001, 0, '2026-10-31', 300.00, 2026, '', 90, '2026-09-30', 90, 'BB', '', 'Fattura 90', 0, '', '', NULL, 'S'),
+  ('DEMO2', 61010001, 0, '2027-01-05', 500.00, 2026, '', 5, '2026-12-01', 5, 'BB', '', 'Canone dicembre', 0, '', '', NULL, 'N'),
+  ('DEMO2', 62010001, 0, '2027-01-06', 300.00, 2026, '', 6, '2026-12-01', 6, 'BB', '', 'Consulenza', 0, '', '', NULL, 'N'),
   ('DEMO2', 11010001, 0, '2027-01-31', 100.00, 2026, '', 1, '2026-12-01', 1, 'BB', '', 'Fattura 1', 0, '', '', NULL, 'N');

@@ -1,6 +1,6 @@
 -- Stand-in for the ERP host's database: only the tables and columns that the module and the
 -- host stand-in read or write.
-DROP TABLE IF EXISTS tabditt, tabuser, settbus, anagra, tabcauc, commess, tabpecg, scaden, prinot, saldi CASCADE;
+DROP TABLE IF EXISTS tabditt, tabuser, settbus, anagra, tabcauc, commess, tabpecg, scaden, prinot, saldi, ripca, priana CASCADE;
 
 CREATE TABLE tabditt (
   codditt     varchar(12) PRIMARY KEY,
@@ -34,6 +34,9 @@ CREATE TABLE anagra (
   an_tipo   char(1) NOT NULL DEFAULT 'S',
   an_accperi char(1) NOT NULL DEFAULT 'N',   -- N, S period, D date, I VAT date, V value date
   an_pariva varchar(16) NOT NULL DEFAULT '',
+  an_flci   char(1) NOT NULL DEFAULT 'N',    -- analytic accounting required
+  an_codcacad integer NOT NULL DEFAULT 0,    -- analytic causali, debit and credit
+  an_codcacaa integer NOT NULL DEFAULT 0,
   an_ultagg date NOT NULL DEFAULT CURRENT_DATE,
   PRIMARY KEY (codditt, an_conto)
 );
@@ -125,4 +128,27 @@ CREATE TABLE saldi (
   sa_dare  numeric(18,2) NOT NULL DEFAULT 0,
   sa_avere numeric(18,2) NOT NULL DEFAULT 0,
   PRIMARY KEY (codditt, sa_conto, sa_anno)
+);
+
+-- Analytic allocation of an account: cost centre, percentage, job number.
+CREATE TABLE ripca (
+  codditt   varchar(12) NOT NULL,
+  rc_conto  integer NOT NULL,
+  rc_codcena integer NOT NULL,
+  rc_perc   numeric(7,4) NOT NULL,
+  rc_commeca integer NOT NULL DEFAULT 0
+);
+
+-- Analytic detail of ledger lines (pa_doppia 'S' for double-entry).
+CREATE TABLE priana (
+  codditt    varchar(12) NOT NULL,
+  pa_datreg  date NOT NULL,
+  pa_numreg  integer NOT NULL,
+  pa_riga    integer NOT NULL,
+  pa_codcena integer NOT NULL DEFAULT 0,
+  pa_importo numeric(18,2) NOT NULL DEFAULT 0,
+  pa_datini  date,
+  pa_datfin  date,
+  pa_commeca integer NOT NULL DEFAULT 0,
+  pa_doppia  char(1) NOT NULL DEFAULT 'N'
 );

@@ -1,0 +1,68 @@
+''' <summary>Analytic accounting of the imported lines, through FRMTXICPG and the entity.</summary>
+<Collection("db")>
+Public Class AnaliticaTests
+    Private ReadOnly oApp As CLE__APP
+    Private ReadOnly frm As FRMTXIEDF
+    Private Const RECORDS As String =
+        "DEMO2;P;15/12/2026;61010001;14010001;500.00;10;2026;;5;;;;Canone;0;0;0" & vbCrLf &
+        "DEMO2;P;15/12/2026;62010001;14010001;300.00;10;2026;;6;;;;Consulenza;0;0;0" & vbCrLf
+
+    Public Sub New()
+        Reset()
+        HostDb.Query("UPDATE tabditt SET dt_gestca='S' WHERE codditt='DEMO2'")
+        oApp = NuovaApp("DEMO2")
+        frm = Apri(oApp)
+        frm.edFileIncPag.Text = Path.Combine(oApp.AscDir, "RITCOGE.txt")
+        File.WriteAllText(frm.edFileIncPag.Text, RECORDS)
+    End Sub
+
+    Private Sub Anteprima(ByVal azione As Action(Of FRMTXICPG))
+        Rispondi(Of FRMTXICPG)(azione)
+        frm.cmdFileIncPag_Click(Nothing, Nothing)
+        frm.Close()
+        If ErroreRisposta IsNot Nothing Then Throw ErroreRisposta
+    End Sub
+
+    <Fact>
+    Public Sub DettaglioDaRipartizioneOCompilatoNellaFinestraHost()
+        Dim vImporti() As Object = Nothing
+        Anteprima(Sub(f)
+                      vImporti = Array.ConvertAll(f.dsIcpg.Tables("PRIANA2FULL").Select(), Function(r) r("pa2_importo"))
+                      Assert.Empty(f.dsIcpg.Tables("PRIANAFULL").Rows)
+                      f.tlbElabora.PerformClick()
+                      f.grPngr.CurrentCell = f.grPngr.Rows(2).Cells(0)
+                      f.ActiveControl = f.grPngr
+                      Rispondi(Of HostProgramForm)(Sub(p)
+                                                       Dim dt As DataTable = CType(p.oParam.ctlPar1, DataSet).Tables("PRIANA2")
+                                                       dt.Rows.Add(#12/15/2026#, 2, 1, 300, 300D)
+                                                       p.cmdConferma.PerformClick()
+                                                   End Sub)
+                      f.tlbContabAnalitica.PerformClick()
+                      f.tlbElabora.PerformClick()
+                  End Sub)
+        Assert.Equal(New Object() {300D, 200D}, vImporti)
+        Assert.Contains("richiede la compilazione della contabilità analitica", Log(oApp))
+        Assert.Equal(3L, CLng(HostDb.Query("SELECT COUNT(*) FROM priana WHERE pa_doppia='S'").Rows(0)(0)))
+        Assert.Equal(300D, CDec(HostDb.Query("SELECT pa_importo FROM priana WHERE pa_numreg=2").Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub ImportoCheNonQuadraBloccaDateDiverseAvvisano()
+        Dim bAvviso As Boolean = False
+        Anteprima(Sub(f)
+                      f.dsIcpg.Tables("PRIANA2FULL").Rows(0)("pa2_importo") = 250D
+                      f.dsIcpg.Tables("PRIANA2FULL").Rows.Add(#12/15/2026#, 2, 1, 300, 300D)
+                      f.tlbElabora.PerformClick()
+                      f.dsIcpg.Tables("PRIANA2FULL").Rows(0)("pa2_importo") = 300D
+                      f.dsIcpg.Tables("PRIANA2FULL").Rows(0)("pa2_datini") = #1/1/2027#
+                      Rispondi(Of FRMTXMSGB)(Sub(m)
+                                                 bAvviso = m.mbLog.Text.Contains("Reg n° '1' riga '1'")
+                                                 m.Close()
+                                             End Sub)
+                      f.tlbElabora.PerformClick()
+                  End Sub)
+        Assert.Contains("non quadra con l'importo definito in analitica", Log(oApp))
+        Assert.True(bAvviso)
+        Assert.Equal(3L, CLng(HostDb.Query("SELECT COUNT(*) FROM priana").Rows(0)(0)))
+    End Sub
+End Class
