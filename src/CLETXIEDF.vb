@@ -122,6 +122,21 @@ Public Class CLETXIEDF
         ThrowRemoteEvent(New NTSEventArgs(strTipo, n.ToString))
     End Sub
 
+    ''' <summary>Hands dt on in ds and writes a record of each row to strFileName (none where fnRecord
+    ''' gives Nothing), with the PROGRESS_START and PROGRESS_STEP events.</summary>
+    Private Sub ScriviFile(ByRef ds As DataSet, ByVal dt As DataTable, ByVal fnRecord As Func(Of DataRow, String))
+        ds = New DataSet
+        ds.Tables.Add(dt)
+        Progress("PROGRESS_START", dt.Rows.Count)
+        Using sw As New StreamWriter(strFileName, False)
+            For i As Integer = 0 To dt.Rows.Count - 1
+                Dim strRecord As String = fnRecord(dt.Rows(i))
+                If strRecord IsNot Nothing Then sw.WriteLine(strRecord)
+                Progress("PROGRESS_STEP", i + 1)
+            Next
+        End Using
+    End Sub
+
     ''' <summary>The company's accounts, all or those new or changed since dData, to strFileName.</summary>
     Public Overridable Function EsportaPDC(ByRef ds As DataSet, ByVal strDitta As String, ByVal bAll As Boolean, ByVal bNonAgg As Boolean, ByVal dData As Date) As Boolean
         Dim dt As DataTable
@@ -130,17 +145,7 @@ Public Class CLETXIEDF
             LeggiOpzioni()
             dt = HostDb.Query("SELECT an_conto, an_descr1, an_tipo, an_pariva FROM anagra WHERE codditt=@p0 AND (@p1 OR an_ultagg >= @p2) ORDER BY an_conto", strDitta, bAll, dData.Date)
             dt.TableName = "ANAGRA"
-            ds = New DataSet
-            ds.Tables.Add(dt)
-            Progress("PROGRESS_START", dt.Rows.Count)
-            Using sw As New StreamWriter(strFileName, False)
-                For i As Integer = 0 To dt.Rows.Count - 1
-                    With dt.Rows(i)
-                        sw.WriteLine(Record(!an_conto, !an_descr1, !an_tipo, !an_pariva))
-                    End With
-                    Progress("PROGRESS_STEP", i + 1)
-                Next
-            End Using
+            ScriviFile(ds, dt, Function(dr) Record(dr!an_conto, dr!an_descr1, dr!an_tipo, dr!an_pariva))
             If Not bNonAgg Then SaveSettingBus("BSTXIEDF", "RECENT", ".", "DataPDC", NTSCStr(Date.Today), " ", "NS.", "...", "...")
             Return True
         Catch ex As Exception
@@ -149,13 +154,35 @@ Public Class CLETXIEDF
         End Try
     End Function
 
+    ''' <summary>The record of a due date; Nothing, with the reason in strLogIedf, when it can't be written whole.</summary>
+    Private Function RecordScadenza(ByVal dr As DataRow) As String
+        Dim strNote As String
+        With dr
+            Dim bRid As Boolean = NTSCStr(!sc_tippaga) = "RD"
+            Dim bSepa As Boolean = bRid AndAlso bGestRIDSEPA
+            If bSepa AndAlso (NTSCStr(!sc_iban).Trim = "" OrElse NTSCStr(!sc_mandato).Trim = "" OrElse IsDBNull(!sc_datmand)) Then
+                strLogIedf &= oApp.Tr(Me, 128230022698279402, "Scadenza del |" & Campo(!sc_datsca) & "| conto |" & NTSCStr(!sc_conto) & "| partita |" &
+                                      NTSCStr(!sc_annpar) & "/" & NTSCStr(!sc_alfpar) & "/" & NTSCStr(!sc_numpar) & "| non esportata: RID senza IBAN o mandato SEPA.") & vbCrLf
+                Return Nothing
+            End If
+            If NTSCStr(!an_tipo) = "E" Then
+                strNote = strContoEffettiNote
+            Else
+                strNote = If(bRiportaDescrScadenSuNote, NTSCStr(!sc_descr), "")
+            End If
+            Return Record(!an_tipo, !sc_conto, !an_descr1, !sc_datsca, !sc_importo, !sc_annpar, !sc_alfpar, !sc_numpar,
+                          !sc_datdoc, !sc_numdoc, !sc_tippaga, !sc_prov, strNote,
+                          If(bSepa, !sc_iban, ""), If(bSepa, !sc_mandato, ""), If(bSepa, !sc_datmand, ""),
+                          If(bRid AndAlso bEsportaNumCommessa AndAlso NTSCInt(!sc_commeca) <> 0, !sc_commeca, ""))
+        End With
+    End Function
+
     ''' <summary>The company's open due dates to strFileName, shaped by the options of tab 2; a due date
     ''' that can't be written whole is left out and named in strLogIedf.</summary>
     Public Overridable Function EsportaScadenziario(ByRef ds As DataSet, ByVal strDitta As String, ByVal bBO As Boolean, ByVal bOR As Boolean) As Boolean
         Const strSel As String = "SELECT s.*, a.an_descr1, a.an_tipo FROM scaden s JOIN anagra a ON a.codditt = s.codditt AND a.an_conto = s.sc_conto " &
                                  "WHERE s.codditt = @p0 AND s.sc_saldato = 'N' AND "
         Dim dt, dtEff As DataTable
-        Dim strNote As String
         Try
             strDittaCorrente = strDitta
             strLogIedf = ""
@@ -179,32 +206,7 @@ Public Class CLETXIEDF
                 dr("an_tipo") = "E"
             Next
             dt.Merge(dtEff)
-            ds = New DataSet
-            ds.Tables.Add(dt)
-            Progress("PROGRESS_START", dt.Rows.Count)
-            Using sw As New StreamWriter(strFileName, False)
-                For i As Integer = 0 To dt.Rows.Count - 1
-                    With dt.Rows(i)
-                        Dim bRid As Boolean = NTSCStr(!sc_tippaga) = "RD"
-                        Dim bSepa As Boolean = bRid AndAlso bGestRIDSEPA
-                        If bSepa AndAlso (NTSCStr(!sc_iban).Trim = "" OrElse NTSCStr(!sc_mandato).Trim = "" OrElse IsDBNull(!sc_datmand)) Then
-                            strLogIedf &= oApp.Tr(Me, 128230022698279402, "Scadenza del |" & Campo(!sc_datsca) & "| conto |" & NTSCStr(!sc_conto) & "| partita |" &
-                                                  NTSCStr(!sc_annpar) & "/" & NTSCStr(!sc_alfpar) & "/" & NTSCStr(!sc_numpar) & "| non esportata: RID senza IBAN o mandato SEPA.") & vbCrLf
-                        Else
-                            If NTSCStr(!an_tipo) = "E" Then
-                                strNote = strContoEffettiNote
-                            Else
-                                strNote = If(bRiportaDescrScadenSuNote, NTSCStr(!sc_descr), "")
-                            End If
-                            sw.WriteLine(Record(!an_tipo, !sc_conto, !an_descr1, !sc_datsca, !sc_importo, !sc_annpar, !sc_alfpar, !sc_numpar,
-                                                !sc_datdoc, !sc_numdoc, !sc_tippaga, !sc_prov, strNote,
-                                                If(bSepa, !sc_iban, ""), If(bSepa, !sc_mandato, ""), If(bSepa, !sc_datmand, ""),
-                                                If(bRid AndAlso bEsportaNumCommessa AndAlso NTSCInt(!sc_commeca) <> 0, !sc_commeca, "")))
-                        End If
-                    End With
-                    Progress("PROGRESS_STEP", i + 1)
-                Next
-            End Using
+            ScriviFile(ds, dt, AddressOf RecordScadenza)
             Return True
         Catch ex As Exception
             GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
@@ -225,6 +227,10 @@ Public Class CLETXIEDF
             If strRiga.Trim <> "" AndAlso strRiga.Split(SEP(0))(0).Trim <> strDittaDocFinance Then Return False
         Next
         Return True
+    End Function
+
+    Private Shared Function ImportoFile(ByVal str As String) As Decimal
+        Return NTSCDec(str.Replace(".", ","))
     End Function
 
     Private Shared Function Tabella(ByVal ds As DataSet, ByVal strNome As String, ByVal strColonne As String) As DataTable
@@ -270,7 +276,7 @@ Public Class CLETXIEDF
                 End If
                 dicNumreg(nAnno) += 1
                 Dim bIncasso As Boolean = v(1).Trim.ToUpper = "I"
-                Dim dImporto As Decimal = NTSCDec(v(5).Replace(".", ","))
+                Dim dImporto As Decimal = ImportoFile(v(5)), dImportoVal As Decimal = ImportoFile(v(16))
                 Dim nConti() As Integer = {NTSCInt(v(3)), NTSCInt(v(4))}
                 Dim strErrore As String = ""
                 dt = HostDb.Query("SELECT tb_descauc FROM tabcauc WHERE codditt=@p0 AND tb_codcauc=@p1", strDitta, NTSCInt(v(6)))
@@ -285,8 +291,8 @@ Public Class CLETXIEDF
                     dr!pn_causale = NTSCInt(v(6)) : dr!pn_descauc = strDescauc : dr!pn_conto = nConto : dr!pn_controp = nControp
                     dr!pn_importo = dImporto : dr!pn_darave = If(bDare, "D", "A")
                     dr!pn_dare = If(bDare, dImporto, 0D) : dr!pn_avere = If(bDare, 0D, dImporto)
-                    dr!pn_codvalu = NTSCInt(v(14)) : dr!pn_cambio = NTSCDec(v(15).Replace(".", ","))
-                    dr!pn_dareval = If(bDare, NTSCDec(v(16).Replace(".", ",")), 0D) : dr!pn_avereval = If(bDare, 0D, NTSCDec(v(16).Replace(".", ",")))
+                    dr!pn_codvalu = NTSCInt(v(14)) : dr!pn_cambio = ImportoFile(v(15))
+                    dr!pn_dareval = If(bDare, dImportoVal, 0D) : dr!pn_avereval = If(bDare, 0D, dImportoVal)
                     dr!pn_descr = v(13).Trim : dr!pn_numdoc = NTSCInt(v(11)) : dr!pn_alfdoc = "" : dr!pn_numpro = 0
                     If v(10).Trim <> "" Then dr!pn_datdoc = NTSCDate(v(10))
                     If v(12).Trim <> "" Then dr!pn_dtvaluta = NTSCDate(v(12))
@@ -370,6 +376,10 @@ Public Class CLETXIEDF
         End Try
     End Sub
 
+    Private Shared Function Registrazione(ByVal oDatreg As Object, ByVal oNumreg As Object) As String
+        Return NTSCStr(oDatreg) & "|" & NTSCStr(oNumreg)
+    End Function
+
     ''' <summary>In one transaction: the registrations without errors into the ledger, their due dates
     ''' closed or reduced, the balances updated. False, with nothing written, when anything fails.</summary>
     Public Overridable Function SalvaDatiImportati(ByVal strDitta As String, ByRef ds As DataSet) As Boolean
@@ -380,12 +390,12 @@ Public Class CLETXIEDF
             Dim dtPn As DataTable = ds.Tables("PRINOT")
             Dim lstErr As New List(Of String)
             For Each dr As DataRow In dtPn.Rows
-                If NTSCStr(dr!xx_errore).Trim <> "" Then lstErr.Add(NTSCStr(dr!pn_datreg) & "|" & NTSCStr(dr!pn_numreg))
+                If NTSCStr(dr!xx_errore).Trim <> "" Then lstErr.Add(Registrazione(dr!pn_datreg, dr!pn_numreg))
             Next
             cn = OpenConnection()
             tr = cn.BeginTransaction()
             For Each dr As DataRow In dtPn.Rows
-                If lstErr.Contains(NTSCStr(dr!pn_datreg) & "|" & NTSCStr(dr!pn_numreg)) Then Continue For
+                If lstErr.Contains(Registrazione(dr!pn_datreg, dr!pn_numreg)) Then Continue For
                 If NTSCInt(dr!pn_riga) = 1 Then lstReg.Add({strDitta, dr!pn_datreg, dr!pn_numreg})
                 HostDb.Execute(cn, tr, "INSERT INTO prinot (codditt, pn_datreg, pn_numreg, pn_riga, pn_causale, pn_conto, pn_controp, pn_dare, pn_avere, pn_descr, " &
                                "pn_datdoc, pn_numdoc, pn_alfdoc, pn_annpar, pn_alfpar, pn_numpar, pn_dtvaluta, pn_datini, pn_datfin, pn_codvalu, pn_cambio, " &
@@ -404,13 +414,13 @@ Public Class CLETXIEDF
             Next
             Dim strP As String = If(bCa2, "pa2_", "pa_")
             For Each drCa As DataRow In ds.Tables(If(bCa2, "PRIANA2FULL", "PRIANAFULL")).Rows
-                If lstErr.Contains(NTSCStr(drCa(strP & "datreg")) & "|" & NTSCStr(drCa(strP & "numreg"))) Then Continue For
+                If lstErr.Contains(Registrazione(drCa(strP & "datreg"), drCa(strP & "numreg"))) Then Continue For
                 HostDb.Execute(cn, tr, "INSERT INTO priana (codditt, pa_datreg, pa_numreg, pa_riga, pa_codcena, pa_importo, pa_datini, pa_datfin, pa_commeca, pa_doppia) " &
                                "VALUES (@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7,@p8,@p9)", strDitta, drCa(strP & "datreg"), drCa(strP & "numreg"), drCa(strP & "riga"),
                                NTSCInt(drCa(strP & "codcena")), NTSCDec(drCa(strP & "importo")), drCa(strP & "datini"), drCa(strP & "datfin"), NTSCInt(drCa(strP & "commeca")), If(bCa2, "S", "N"))
             Next
             For Each dr As DataRow In ds.Tables("SALDI").Rows
-                If lstErr.Contains(NTSCStr(dr!rx_datreg) & "|" & NTSCStr(dr!rx_numreg)) Then Continue For
+                If lstErr.Contains(Registrazione(dr!rx_datreg, dr!rx_numreg)) Then Continue For
                 HostDb.Execute(cn, tr, "INSERT INTO saldi (codditt, sa_conto, sa_anno, sa_dare, sa_avere) VALUES (@p0,@p1,@p2,@p3,@p4) ON CONFLICT (codditt, sa_conto, sa_anno) " &
                                "DO UPDATE SET sa_dare = saldi.sa_dare + EXCLUDED.sa_dare, sa_avere = saldi.sa_avere + EXCLUDED.sa_avere", strDitta, dr!rx_conto, dr!rx_anno, dr!rx_dare, dr!rx_avere)
             Next
