@@ -150,70 +150,10 @@ Namespace SytaVan
         End Sub
     End Class
 
-    Public Class NTSOpenFileDialog
+    ''' <summary>The host's file dialog: the members that both kinds share, over the WinForms dialog.</summary>
+    Public Class NTSFileDialog(Of T As {FileDialog, New})
         Implements IDisposable
-        Private ReadOnly dlg As New OpenFileDialog
-        Public Property oMenu As CLE__MENU
-        Public Property Multiselect As Boolean
-            Get
-                Return dlg.Multiselect
-            End Get
-            Set(ByVal value As Boolean)
-                dlg.Multiselect = value
-            End Set
-        End Property
-        Public Property ShowHelp As Boolean
-        Public Property Title As String
-            Get
-                Return dlg.Title
-            End Get
-            Set(ByVal value As String)
-                dlg.Title = value
-            End Set
-        End Property
-        Public Property DefaultExt As String
-            Get
-                Return dlg.DefaultExt
-            End Get
-            Set(ByVal value As String)
-                dlg.DefaultExt = value
-            End Set
-        End Property
-        Public Property Filter As String
-            Get
-                Return dlg.Filter
-            End Get
-            Set(ByVal value As String)
-                dlg.Filter = value
-            End Set
-        End Property
-        Public Property InitialDirectory As String
-            Get
-                Return dlg.InitialDirectory
-            End Get
-            Set(ByVal value As String)
-                dlg.InitialDirectory = value
-            End Set
-        End Property
-        Public Property FileName As String
-            Get
-                Return dlg.FileName
-            End Get
-            Set(ByVal value As String)
-                dlg.FileName = value
-            End Set
-        End Property
-        Public Function ShowDialog() As DialogResult
-            Return dlg.ShowDialog()
-        End Function
-        Public Sub Dispose() Implements IDisposable.Dispose
-            dlg.Dispose()
-        End Sub
-    End Class
-
-    Public Class NTSSaveFileDialog
-        Implements IDisposable
-        Private ReadOnly dlg As New SaveFileDialog
+        Protected ReadOnly dlg As New T
         Public Property oMenu As CLE__MENU
         Public Property ShowHelp As Boolean
         Public Property Title As String
@@ -238,14 +178,6 @@ Namespace SytaVan
             End Get
             Set(ByVal value As String)
                 dlg.Filter = value
-            End Set
-        End Property
-        Public Property OverwritePrompt As Boolean
-            Get
-                Return dlg.OverwritePrompt
-            End Get
-            Set(ByVal value As Boolean)
-                dlg.OverwritePrompt = value
             End Set
         End Property
         Public Property CheckPathExists As Boolean
@@ -278,6 +210,30 @@ Namespace SytaVan
         Public Sub Dispose() Implements IDisposable.Dispose
             dlg.Dispose()
         End Sub
+    End Class
+
+    Public Class NTSOpenFileDialog
+        Inherits NTSFileDialog(Of OpenFileDialog)
+        Public Property Multiselect As Boolean
+            Get
+                Return dlg.Multiselect
+            End Get
+            Set(ByVal value As Boolean)
+                dlg.Multiselect = value
+            End Set
+        End Property
+    End Class
+
+    Public Class NTSSaveFileDialog
+        Inherits NTSFileDialog(Of SaveFileDialog)
+        Public Property OverwritePrompt As Boolean
+            Get
+                Return dlg.OverwritePrompt
+            End Get
+            Set(ByVal value As Boolean)
+                dlg.OverwritePrompt = value
+            End Set
+        End Property
     End Class
 
     ' ---- Bars -------------------------------------------------------------------------------
@@ -336,9 +292,8 @@ Namespace SytaVan
 
     ''' <summary>A menu item; as a check box, each click toggles Checked and raises CheckedChanged.</summary>
     Public Class NTSBarMenuItem
-        Inherits BarButtonItem
+        Inherits NTSBarButtonItem
         Public Event CheckedChanged As ItemClickEventHandler
-        Public Property GlyphPath As String = ""
         Public Property NTSIsCheckBox As Boolean
         Public Property Checked As Boolean
 
