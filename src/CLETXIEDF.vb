@@ -258,7 +258,7 @@ Public Class CLETXIEDF
                            "pn_numpro:i, pn_opnome, pn_ultagg:d, xx_accperi, xx_errore, xx_flci, xx_flagritenuta, xx_flagnotula, xx_spezzascad, " &
                            "xx_creascadenza, xx_ivadifferita, pn_ieddatregr:d, pn_iednumregr:i, pn_iedrigaregr:i, xx_codcacad:i, xx_codcacaa:i, xx_scadid:i")
             Tabella(ds, "PAGCOMP", "rtp_datreg:d, rtp_numreg:i, rtp_riga:i, rtp_progr:i")
-            Tabella(ds, "RITENUT", "rt_datreg:d, rt_numreg:i, rt_riga:i, rt_importo:n")
+            Tabella(ds, "RITENUT", "rt_datreg:d, rt_numreg:i, rt_riga:i, rt_progr:i, rt_importo:n, rt_altriprev:n, rt_prritper:n")
             For Each strTab As String In {"PRIANA", "PRIANAFULL"}
                 Tabella(ds, strTab, "pa_datreg:d, pa_numreg:i, pa_riga:i, pa_codcena:i, pa_importo:n, pa_datini:d, pa_datfin:d, pa_commeca:i")
             Next
@@ -332,6 +332,7 @@ Public Class CLETXIEDF
                         dr!xx_errore = If(nRiga = 1, strErrore, "")
                     End If
                     dtPn.Rows.Add(dr)
+                    If nRiga = 1 AndAlso NTSCStr(dr!xx_conto) <> "" Then RitenutaIvaDiff(dr, bIncasso)
                     If NTSCStr(dr!xx_flci) = "1" Then RipartizioneCA(dr)
                     dtSaldi.Rows.Add(dDatreg, dr!pn_numreg, nConto, nAnno, dr!pn_dare, dr!pn_avere)
                 Next
@@ -342,6 +343,36 @@ Public Class CLETXIEDF
             GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
             Return False
         End Try
+    End Function
+
+    ''' <summary>A payment to a supplier subject to withholding waits for its withholding (PAGCOMP with
+    ''' rtp_progr 0), and is a fee note's when an open fee note has its document number; a collection
+    ''' with the deferred-VAT causale is linked to the customer's invoice of its document number.</summary>
+    Private Sub RitenutaIvaDiff(ByVal dr As DataRow, ByVal bIncasso As Boolean)
+        Dim dt As DataTable
+        If Not bIncasso Then
+            dt = HostDb.Query("SELECT an_ritenuta FROM anagra WHERE codditt=@p0 AND an_conto=@p1", dr!codditt, dr!pn_conto)
+            If NTSCStr(dt.Rows(0)(0)) = "N" Then Return
+            dr!xx_flagritenuta = "S"
+            dr.Table.DataSet.Tables("PAGCOMP").Rows.Add(dr!pn_datreg, dr!pn_numreg, dr!pn_riga, 0)
+            dt = HostDb.Query("SELECT ri_progr FROM ritenute WHERE codditt=@p0 AND ri_conto=@p1 AND ri_notula='S' AND ri_numdoc=@p2 AND ri_pagato < ri_totale", dr!codditt, dr!pn_conto, dr!pn_numdoc)
+            If dt.Rows.Count > 0 Then dr!xx_flagnotula = "S"
+        ElseIf NTSCInt(dr!pn_causale) = nIvaDiff Then
+            dr!xx_ivadifferita = "S"
+            dt = HostDb.Query("SELECT id_datreg, id_numreg, id_riga FROM ivadiff WHERE codditt=@p0 AND id_conto=@p1 AND id_numdoc=@p2 AND id_incassato < id_totale " &
+                              "ORDER BY id_datreg, id_numreg", dr!codditt, dr!pn_conto, dr!pn_numdoc)
+            Dim drFatt As DataRow = Array.Find(dt.Select(), Function(r) Not FatturaCollegata(dr.Table.DataSet, r(0), r(1), r(2)))
+            If drFatt IsNot Nothing Then
+                dr!pn_ieddatregr = drFatt(0) : dr!pn_iednumregr = drFatt(1) : dr!pn_iedrigaregr = drFatt(2)
+            ElseIf NTSCStr(dr!xx_errore) = "" Then
+                dr!xx_errore = strSellIvaDiffMan
+            End If
+        End If
+    End Sub
+
+    ''' <summary>A collection of the preview is already linked to this deferred-VAT invoice.</summary>
+    Public Shared Function FatturaCollegata(ByVal ds As DataSet, ByVal oDatreg As Object, ByVal oNumreg As Object, ByVal oRiga As Object) As Boolean
+        Return ds.Tables("PRINOT").Select("pn_ieddatregr = " & CDataSQL(oDatreg) & " AND pn_iednumregr = " & NTSCInt(oNumreg) & " AND pn_iedrigaregr = " & NTSCInt(oRiga)).Length > 0
     End Function
 
     ''' <summary>The line's analytic detail from its account's allocation (the options' job number where
@@ -399,11 +430,11 @@ Public Class CLETXIEDF
                 If NTSCInt(dr!pn_riga) = 1 Then lstReg.Add({strDitta, dr!pn_datreg, dr!pn_numreg})
                 HostDb.Execute(cn, tr, "INSERT INTO prinot (codditt, pn_datreg, pn_numreg, pn_riga, pn_causale, pn_conto, pn_controp, pn_dare, pn_avere, pn_descr, " &
                                "pn_datdoc, pn_numdoc, pn_alfdoc, pn_annpar, pn_alfpar, pn_numpar, pn_dtvaluta, pn_datini, pn_datfin, pn_codvalu, pn_cambio, " &
-                               "pn_dareval, pn_avereval, pn_escomp, pn_opnome, pn_ultagg) VALUES (@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7,@p8,@p9,@p10,@p11,@p12,@p13,@p14," &
-                               "@p15,@p16,@p17,@p18,@p19,@p20,@p21,@p22,@p23,@p24,@p25)", strDitta, dr!pn_datreg, dr!pn_numreg, dr!pn_riga, dr!pn_causale,
-                               dr!pn_conto, dr!pn_controp, dr!pn_dare, dr!pn_avere, dr!pn_descr, dr!pn_datdoc, dr!pn_numdoc, dr!pn_alfdoc, dr!pn_annpar,
-                               dr!pn_alfpar, dr!pn_numpar, dr!pn_dtvaluta, dr!pn_datini, dr!pn_datfin, dr!pn_codvalu, dr!pn_cambio, dr!pn_dareval,
-                               dr!pn_avereval, dr!pn_escomp, dr!pn_opnome, dr!pn_ultagg)
+                               "pn_dareval, pn_avereval, pn_escomp, pn_opnome, pn_ultagg, pn_ieddatregr, pn_iednumregr, pn_iedrigaregr) VALUES (@p0,@p1,@p2,@p3,@p4,@p5,@p6," &
+                               "@p7,@p8,@p9,@p10,@p11,@p12,@p13,@p14,@p15,@p16,@p17,@p18,@p19,@p20,@p21,@p22,@p23,@p24,@p25,@p26,@p27,@p28)", strDitta, dr!pn_datreg,
+                               dr!pn_numreg, dr!pn_riga, dr!pn_causale, dr!pn_conto, dr!pn_controp, dr!pn_dare, dr!pn_avere, dr!pn_descr, dr!pn_datdoc, dr!pn_numdoc,
+                               dr!pn_alfdoc, dr!pn_annpar, dr!pn_alfpar, dr!pn_numpar, dr!pn_dtvaluta, dr!pn_datini, dr!pn_datfin, dr!pn_codvalu, dr!pn_cambio,
+                               dr!pn_dareval, dr!pn_avereval, dr!pn_escomp, dr!pn_opnome, dr!pn_ultagg, dr!pn_ieddatregr, dr!pn_iednumregr, dr!pn_iedrigaregr)
                 If NTSCInt(dr!xx_scadid) <> 0 Then
                     If NTSCStr(dr!xx_spezzascad) = "S" Then
                         HostDb.Execute(cn, tr, "UPDATE scaden SET sc_importo = sc_importo - @p0 WHERE sc_id=@p1", dr!pn_importo, dr!xx_scadid)
@@ -411,6 +442,22 @@ Public Class CLETXIEDF
                         HostDb.Execute(cn, tr, "UPDATE scaden SET sc_saldato='S' WHERE sc_id=@p0", dr!xx_scadid)
                     End If
                 End If
+                If NTSCStr(dr!xx_creascadenza) = "S" Then
+                    HostDb.Execute(cn, tr, "INSERT INTO scaden (codditt, sc_conto, sc_controp, sc_datsca, sc_importo, sc_annpar, sc_alfpar, sc_numpar, sc_datdoc, sc_numdoc, " &
+                                   "sc_descr, sc_saldato) VALUES (@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7,@p8,@p9,@p10,'S')", strDitta, dr!pn_conto, dr!pn_controp,
+                                   dr!pn_datreg, dr!pn_importo, dr!pn_annpar, dr!pn_alfpar, dr!pn_numpar, dr!pn_datdoc, dr!pn_numdoc, dr!pn_descr)
+                End If
+            Next
+            For Each dr As DataRow In dtPn.Select("xx_ivadifferita = 'S' AND pn_iednumregr <> 0")
+                If Not lstErr.Contains(Registrazione(dr!pn_datreg, dr!pn_numreg)) Then IvaDiffEsigibile(cn, tr, dr)
+            Next
+            For Each drPc As DataRow In ds.Tables("PAGCOMP").Rows
+                If lstErr.Contains(Registrazione(drPc!rtp_datreg, drPc!rtp_numreg)) Then Continue For
+                HostDb.Execute(cn, tr, "INSERT INTO pagcomp (codditt, rtp_datreg, rtp_numreg, rtp_riga, rtp_progr) VALUES (@p0,@p1,@p2,@p3,@p4)", strDitta,
+                               drPc!rtp_datreg, drPc!rtp_numreg, drPc!rtp_riga, drPc!rtp_progr)
+            Next
+            For Each drRt As DataRow In ds.Tables("RITENUT").Rows
+                If Not lstErr.Contains(Registrazione(drRt!rt_datreg, drRt!rt_numreg)) Then RitenutaPagata(cn, tr, drRt)
             Next
             Dim strP As String = If(bCa2, "pa2_", "pa_")
             For Each drCa As DataRow In ds.Tables(If(bCa2, "PRIANA2FULL", "PRIANAFULL")).Rows
@@ -421,8 +468,7 @@ Public Class CLETXIEDF
             Next
             For Each dr As DataRow In ds.Tables("SALDI").Rows
                 If lstErr.Contains(Registrazione(dr!rx_datreg, dr!rx_numreg)) Then Continue For
-                HostDb.Execute(cn, tr, "INSERT INTO saldi (codditt, sa_conto, sa_anno, sa_dare, sa_avere) VALUES (@p0,@p1,@p2,@p3,@p4) ON CONFLICT (codditt, sa_conto, sa_anno) " &
-                               "DO UPDATE SET sa_dare = saldi.sa_dare + EXCLUDED.sa_dare, sa_avere = saldi.sa_avere + EXCLUDED.sa_avere", strDitta, dr!rx_conto, dr!rx_anno, dr!rx_dare, dr!rx_avere)
+                Saldo(cn, tr, strDitta, dr!rx_conto, dr!rx_anno, dr!rx_dare, dr!rx_avere)
             Next
             tr.Commit()
             lstSalvate = lstReg
@@ -435,6 +481,55 @@ Public Class CLETXIEDF
             If cn IsNot Nothing Then cn.Dispose()
         End Try
     End Function
+
+    Private Shared Sub Saldo(ByVal cn As Common.DbConnection, ByVal tr As Common.DbTransaction, ByVal strDitta As String, ByVal nConto As Object, ByVal nAnno As Object,
+                             ByVal dDare As Object, ByVal dAvere As Object)
+        HostDb.Execute(cn, tr, "INSERT INTO saldi (codditt, sa_conto, sa_anno, sa_dare, sa_avere) VALUES (@p0,@p1,@p2,@p3,@p4) ON CONFLICT (codditt, sa_conto, sa_anno) " &
+                       "DO UPDATE SET sa_dare = saldi.sa_dare + EXCLUDED.sa_dare, sa_avere = saldi.sa_avere + EXCLUDED.sa_avere", strDitta, nConto, nAnno, dDare, dAvere)
+    End Sub
+
+    ''' <summary>Two lines added to the registration of dr, with their balances: nConto in debit and
+    ''' nControp in credit of dImporto.</summary>
+    Private Sub RigheGiro(ByVal cn As Common.DbConnection, ByVal tr As Common.DbTransaction, ByVal dr As DataRow, ByVal nCausale As Integer,
+                          ByVal nConto As Integer, ByVal nControp As Integer, ByVal dImporto As Decimal)
+        Dim nRiga As Integer = NTSCInt(HostDb.Query(cn, tr, "SELECT MAX(pn_riga) FROM prinot WHERE codditt=@p0 AND pn_datreg=@p1 AND pn_numreg=@p2", dr!codditt, dr!pn_datreg, dr!pn_numreg).Rows(0)(0))
+        For Each v As Object() In {New Object() {nConto, nControp, dImporto, 0D}, New Object() {nControp, nConto, 0D, dImporto}}
+            nRiga += 1
+            HostDb.Execute(cn, tr, "INSERT INTO prinot (codditt, pn_datreg, pn_numreg, pn_riga, pn_causale, pn_conto, pn_controp, pn_dare, pn_avere, pn_descr, pn_escomp, " &
+                           "pn_opnome) VALUES (@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7,@p8,@p9,@p10,@p11)", dr!codditt, dr!pn_datreg, dr!pn_numreg, nRiga, nCausale, v(0), v(1),
+                           v(2), v(3), dr!pn_descr, dr!pn_escomp, dr!pn_opnome)
+            Saldo(cn, tr, NTSCStr(dr!codditt), v(0), dr!pn_escomp, v(2), v(3))
+        Next
+    End Sub
+
+    ''' <summary>A linked collection of a deferred-VAT invoice: the invoice's collected amount and the VAT
+    ''' that becomes due, moved with the deferred-VAT causale from the invoice's VAT account to the storno
+    ''' account when the options set one.</summary>
+    Private Sub IvaDiffEsigibile(ByVal cn As Common.DbConnection, ByVal tr As Common.DbTransaction, ByVal dr As DataRow)
+        Dim vChiave() As Object = {dr!codditt, dr!pn_ieddatregr, dr!pn_iednumregr, dr!pn_iedrigaregr}
+        Dim drFatt As DataRow = HostDb.Query(cn, tr, "SELECT id_totale, id_imposta, id_ivaesig, id_contoiva FROM ivadiff WHERE codditt=@p0 AND id_datreg=@p1 AND id_numreg=@p2 " &
+                                             "AND id_riga=@p3 FOR UPDATE", vChiave).Rows(0)
+        Dim dIva As Decimal = Math.Min(NTSCDec(drFatt!id_imposta) - NTSCDec(drFatt!id_ivaesig), Math.Round(NTSCDec(drFatt!id_imposta) * NTSCDec(dr!pn_importo) / NTSCDec(drFatt!id_totale), 2))
+        HostDb.Execute(cn, tr, "UPDATE ivadiff SET id_incassato = id_incassato + @p4, id_ivaesig = id_ivaesig + @p5 WHERE codditt=@p0 AND id_datreg=@p1 AND id_numreg=@p2 AND id_riga=@p3",
+                       vChiave.Concat({dr!pn_importo, dIva}).ToArray)
+        If nContoStornoIvaEsigibilitaDifferita <> 0 AndAlso dIva > 0 Then RigheGiro(cn, tr, dr, nIvaDiff, NTSCInt(drFatt!id_contoiva), nContoStornoIvaEsigibilitaDifferita, dIva)
+    End Sub
+
+    ''' <summary>The withholding of a payment line: recorded, what it settles added to the withholding's
+    ''' paid amount, and the amount withheld moved to the options' tax account of the supplier's kind
+    ''' (from the transit account, when the options record withholding there at invoice time).</summary>
+    Private Sub RitenutaPagata(ByVal cn As Common.DbConnection, ByVal tr As Common.DbTransaction, ByVal drRt As DataRow)
+        Dim drPn As DataRow = drRt.Table.DataSet.Tables("PRINOT").Select("pn_datreg = " & CDataSQL(drRt!rt_datreg) & " AND pn_numreg = " & NTSCInt(drRt!rt_numreg) & " AND pn_riga = " & NTSCInt(drRt!rt_riga))(0)
+        HostDb.Execute(cn, tr, "INSERT INTO ritenut (codditt, rt_datreg, rt_numreg, rt_riga, rt_progr, rt_importo, rt_altriprev, rt_prritper) VALUES (@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7)",
+                       drPn!codditt, drRt!rt_datreg, drRt!rt_numreg, drRt!rt_riga, drRt!rt_progr, drRt!rt_importo, drRt!rt_altriprev, drRt!rt_prritper)
+        HostDb.Execute(cn, tr, "UPDATE ritenute SET ri_pagato = ri_pagato + @p0 WHERE ri_progr=@p1", NTSCDec(drPn!pn_importo) + NTSCDec(drRt!rt_importo) + NTSCDec(drRt!rt_prritper), drRt!rt_progr)
+        Dim bProvvigioni As Boolean = NTSCStr(HostDb.Query(cn, tr, "SELECT an_ritenuta FROM anagra WHERE codditt=@p0 AND an_conto=@p1", drPn!codditt, drPn!pn_conto).Rows(0)(0)) = "P"
+        Dim nErario As Integer = If(bProvvigioni, nContoProvvigioni, nContoAutonomi)
+        Dim nTransito As Integer = If(bProvvigioni, nContoTransitoRitenuteProvvigioni, nContoTransitoRitenuteAutonomi)
+        If nErario <> 0 AndAlso NTSCDec(drRt!rt_importo) > 0 Then
+            RigheGiro(cn, tr, drPn, NTSCInt(drPn!pn_causale), If(bContoTransitoRitenute AndAlso nTransito <> 0, nTransito, NTSCInt(drPn!pn_conto)), nErario, NTSCDec(drRt!rt_importo))
+        End If
+    End Sub
 
     ''' <summary>The dates that the line's accrual mode asks for are there and in order.</summary>
     Public Overridable Function ControllaDateCompEconomica(ByVal dr As DataRow) As Boolean
@@ -477,13 +572,61 @@ Public Class CLETXIEDF
         Return True
     End Function
 
+    ''' <summary>Links the payment line dr (line nRiga) to the withholding that the user picks among the
+    ''' supplier's open ones ("VISSERITF:"), proposing its withholding in proportion to the amount paid
+    ''' when the choice changes, then lets the user revise it ("VISRITPAG:"). An empty choice changes
+    ''' nothing.</summary>
     Public Overridable Sub RitenutePag(ByVal nConto As Integer, ByVal strDesConto As String, ByVal nTipo As Integer, ByVal nRiga As Integer, ByVal dImporto As Decimal,
                                       ByVal strDarave As String, ByVal bNotaCred As Boolean, ByVal dr As DataRow, ByVal b1 As Boolean, ByVal b2 As Boolean,
                                       ByVal strDatreg As String, ByVal nNumreg As Integer, ByVal str As String)
+        Try
+            Dim vScelta() As String = ThrowRemoteEvent(New NTSEventArgs("VISSERITF:", dImporto & "|" & nConto & "|" & strDesConto & "|" & bNotaCred)).Split("|"c)
+            If vScelta.Length < 4 Then Return
+            Dim ds As DataSet = dr.Table.DataSet
+            Dim strChiave As String = "{0}datreg = " & CDataSQL(dr!pn_datreg) & " AND {0}numreg = " & NTSCInt(dr!pn_numreg) & " AND {0}riga = " & nRiga
+            Dim vPag() As DataRow = ds.Tables("PAGCOMP").Select(String.Format(strChiave, "rtp_"))
+            Dim drPag As DataRow = If(vPag.Length > 0, vPag(0), ds.Tables("PAGCOMP").Rows.Add(dr!pn_datreg, dr!pn_numreg, nRiga, 0))
+            Dim vRit() As DataRow = ds.Tables("RITENUT").Select(String.Format(strChiave, "rt_"))
+            Dim nProgr As Integer = NTSCInt(vScelta(3))
+            If vRit.Length = 0 OrElse NTSCInt(drPag!rtp_progr) <> nProgr Then
+                For Each drRit As DataRow In vRit
+                    drRit.Delete()
+                Next
+                Dim drRi As DataRow = HostDb.Query("SELECT ri_totale - ri_ritenuta - ri_prritper AS netto, ri_ritenuta, ri_altriprev, ri_prritper FROM ritenute WHERE ri_progr=@p0", nProgr).Rows(0)
+                Dim dQuota As Decimal = If(NTSCDec(drRi!netto) <= 0, 1D, Math.Min(1D, dImporto / NTSCDec(drRi!netto)))
+                ds.Tables("RITENUT").Rows.Add(dr!pn_datreg, dr!pn_numreg, nRiga, nProgr, Math.Round(NTSCDec(drRi!ri_ritenuta) * dQuota, 2),
+                                              Math.Round(NTSCDec(drRi!ri_altriprev) * dQuota, 2), Math.Round(NTSCDec(drRi!ri_prritper) * dQuota, 2))
+            End If
+            drPag!rtp_progr = nProgr
+            Dim vTot() As String = ThrowRemoteEvent(New NTSEventArgs("VISRITPAG:", nRiga & "|" & strDesConto & "|" & strDatreg & "|" & nNumreg)).Split("|"c)
+            If vTot.Length = 3 Then
+                Dim drRit As DataRow = ds.Tables("RITENUT").Select(String.Format(strChiave, "rt_"))(0)
+                drRit!rt_importo = NTSCDec(vTot(0)) : drRit!rt_altriprev = NTSCDec(vTot(1)) : drRit!rt_prritper = NTSCDec(vTot(2))
+            End If
+        Catch ex As Exception
+            GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        End Try
     End Sub
+
+    ''' <summary>Links the collection dr to the customer's deferred-VAT invoice that the user picks
+    ''' ("VISSELIVA:") and clears its error; an empty choice changes nothing.</summary>
     Public Overridable Sub IncassoIvaDiff(ByVal nConto As Integer, ByVal strDesConto As String, ByVal nRiga As Integer, ByVal dImporto As Decimal,
                                           ByVal strDarave As String, ByVal bNotaCred As Boolean, ByVal dr As DataRow, ByVal b1 As Boolean, ByVal o As Object)
+        Try
+            Dim vScelta() As String = ThrowRemoteEvent(New NTSEventArgs("VISSELIVA:", dImporto & "|" & nConto & "|" & strDesConto)).Split("|"c)
+            If vScelta.Length < 3 Then Return
+            dr!pn_ieddatregr = NTSCDate(vScelta(0)) : dr!pn_iednumregr = NTSCInt(vScelta(1)) : dr!pn_iedrigaregr = NTSCInt(vScelta(2))
+            If NTSCStr(dr!xx_errore) = strSellIvaDiffMan Then dr!xx_errore = ""
+        Catch ex As Exception
+            GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        End Try
     End Sub
+
+    ''' <summary>A row whose due date was not found gets a placeholder one, of its account, amount and
+    ''' date, that the save writes already settled.</summary>
     Public Overridable Sub CreaScadenzaFittizia(ByVal dr As DataRow)
+        If NTSCStr(dr!xx_errore) <> ERR_SCADENZA Then Return
+        dr!xx_creascadenza = "S"
+        dr!xx_errore = ""
     End Sub
 End Class

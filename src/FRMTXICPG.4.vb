@@ -405,6 +405,7 @@ Partial Public Class FRMTXICPG
                 ' no effect.
                 Me.ocleIcpg.IncassoIvaDiff(NTSCInt(dvLRow("pn_conto")), NTSCStr(dvLRow("xx_conto")), NTSCInt(dvLRow("pn_riga")), NTSCDec(dvLRow("pn_importo")), _
                                              NTSCStr(dvLRow("pn_darave")), False, dvLRow, False, Nothing)
+                AssegnaColoriGriglia(dvLRow)
                 Exit Sub
             End If
 

@@ -433,7 +433,7 @@ Namespace SytaVan
                 Return New DataGridViewComboBoxColumn With {.DataSource = dtCombo, .DisplayMember = strDisplay, .ValueMember = strValue, .DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing}
             End If
             If strCheck IsNot Nothing Then
-                Return New DataGridViewCheckBoxColumn With {.TrueValue = strCheck, .FalseValue = strUnCheck, .IndeterminateValue = strUnCheck}
+                Return New DataGridViewCheckBoxColumn With {.CellTemplate = New CheckCell, .TrueValue = strCheck, .FalseValue = strUnCheck, .IndeterminateValue = strUnCheck}
             End If
             Return MyBase.CreateColumn()
         End Function
@@ -442,6 +442,16 @@ Namespace SytaVan
             MyBase.Apply()
             If GridViewColumn IsNot Nothing Then GridViewColumn.ReadOnly = Not bEnabled
         End Sub
+
+        ''' <summary>A check cell drawn ticked when its field holds the checked value ("S", "1").</summary>
+        Private Class CheckCell
+            Inherits DataGridViewCheckBoxCell
+            Protected Overrides Function GetValue(ByVal rowIndex As Integer) As Object
+                Dim o As Object = MyBase.GetValue(rowIndex)
+                If TypeOf o Is String Then Return Equals(o, TrueValue)
+                Return o
+            End Function
+        End Class
 
         Public Sub NTSSetParamSTR(ByVal oMenu As CLE__MENU, ByVal strCaption As String, ByVal nLen As Integer, Optional ByVal bAllowEmpty As Boolean = False)
             Caption = strCaption

@@ -1,6 +1,6 @@
 -- Stand-in for the ERP host's database: only the tables and columns that the module and the
 -- host stand-in read or write.
-DROP TABLE IF EXISTS tabditt, tabuser, settbus, anagra, tabcauc, commess, tabpecg, scaden, prinot, saldi, ripca, priana CASCADE;
+DROP TABLE IF EXISTS tabditt, tabuser, settbus, anagra, tabcauc, commess, tabpecg, scaden, prinot, saldi, ripca, priana, ritenute, pagcomp, ritenut, ivadiff CASCADE;
 
 CREATE TABLE tabditt (
   codditt     varchar(12) PRIMARY KEY,
@@ -37,6 +37,7 @@ CREATE TABLE anagra (
   an_flci   char(1) NOT NULL DEFAULT 'N',    -- analytic accounting required
   an_codcacad integer NOT NULL DEFAULT 0,    -- analytic causali, debit and credit
   an_codcacaa integer NOT NULL DEFAULT 0,
+  an_ritenuta char(1) NOT NULL DEFAULT 'N',  -- withholding tax: N none, A self-employed, P agent
   an_ultagg date NOT NULL DEFAULT CURRENT_DATE,
   PRIMARY KEY (codditt, an_conto)
 );
@@ -117,6 +118,9 @@ CREATE TABLE prinot (
   pn_opnome  varchar(20) NOT NULL DEFAULT '',
   pn_ultagg  timestamp NOT NULL DEFAULT now(),
   pn_stampato char(1) NOT NULL DEFAULT 'N',
+  pn_ieddatregr date,                         -- deferred-VAT invoice that a collection settles
+  pn_iednumregr integer NOT NULL DEFAULT 0,
+  pn_iedrigaregr integer NOT NULL DEFAULT 0,
   PRIMARY KEY (codditt, pn_datreg, pn_numreg, pn_riga)
 );
 
@@ -151,4 +155,63 @@ CREATE TABLE priana (
   pa_datfin  date,
   pa_commeca integer NOT NULL DEFAULT 0,
   pa_doppia  char(1) NOT NULL DEFAULT 'N'
+);
+
+-- Withholding tax of suppliers' invoices and fee notes (ri_notula 'S'): open while ri_pagato,
+-- what was paid and withheld, is below ri_totale.
+CREATE TABLE ritenute (
+  codditt     varchar(12) NOT NULL,
+  ri_progr    serial PRIMARY KEY,
+  ri_conto    integer NOT NULL,
+  ri_datreg   date NOT NULL,
+  ri_numreg   integer NOT NULL,
+  ri_riga     integer NOT NULL,
+  ri_numdoc   integer NOT NULL DEFAULT 0,
+  ri_datdoc   date,
+  ri_descr    varchar(60) NOT NULL DEFAULT '',
+  ri_notula   char(1) NOT NULL DEFAULT 'N',
+  ri_notacred char(1) NOT NULL DEFAULT 'N',
+  ri_totale   numeric(18,2) NOT NULL,
+  ri_ritenuta numeric(18,2) NOT NULL DEFAULT 0,  -- withholding tax
+  ri_altriprev numeric(18,2) NOT NULL DEFAULT 0, -- other social security, the payer's share
+  ri_prritper numeric(18,2) NOT NULL DEFAULT 0,  -- social security withheld from the payee
+  ri_pagato   numeric(18,2) NOT NULL DEFAULT 0
+);
+
+-- Payment lines and the withholding (ri_progr) that each settles, with the amounts withheld.
+CREATE TABLE pagcomp (
+  codditt    varchar(12) NOT NULL,
+  rtp_datreg date NOT NULL,
+  rtp_numreg integer NOT NULL,
+  rtp_riga   integer NOT NULL,
+  rtp_progr  integer NOT NULL
+);
+CREATE TABLE ritenut (
+  codditt    varchar(12) NOT NULL,
+  rt_datreg  date NOT NULL,
+  rt_numreg  integer NOT NULL,
+  rt_riga    integer NOT NULL,
+  rt_progr   integer NOT NULL,
+  rt_importo numeric(18,2) NOT NULL DEFAULT 0,
+  rt_altriprev numeric(18,2) NOT NULL DEFAULT 0,
+  rt_prritper numeric(18,2) NOT NULL DEFAULT 0
+);
+
+-- Sales invoices with deferred VAT, recorded on id_contoiva: open while id_incassato is below
+-- id_totale; id_ivaesig is the VAT that their collections made due.
+CREATE TABLE ivadiff (
+  codditt      varchar(12) NOT NULL,
+  id_conto     integer NOT NULL,
+  id_datreg    date NOT NULL,
+  id_numreg    integer NOT NULL,
+  id_riga      integer NOT NULL,
+  id_numdoc    integer NOT NULL DEFAULT 0,
+  id_datdoc    date,
+  id_descr     varchar(60) NOT NULL DEFAULT '',
+  id_totale    numeric(18,2) NOT NULL,
+  id_imposta   numeric(18,2) NOT NULL,
+  id_contoiva  integer NOT NULL,
+  id_incassato numeric(18,2) NOT NULL DEFAULT 0,
+  id_ivaesig   numeric(18,2) NOT NULL DEFAULT 0,
+  PRIMARY KEY (codditt, id_datreg, id_numreg, id_riga)
 );
