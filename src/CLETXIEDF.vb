@@ -52,8 +52,9 @@ Public Class CLETXIEDF
             strDittaCorrente = strDitta
             dt = HostDb.Query("SELECT dt_gestca, dt_gestcadc, dt_gestrid FROM tabditt WHERE codditt=@p0", strDitta)
             If dt.Rows.Count > 0 Then
-                bCa = NTSCStr(dt.Rows(0)!dt_gestca) = "S"
                 bCa2 = NTSCStr(dt.Rows(0)!dt_gestcadc) = "S"
+                ' Double-entry wins when the company has both
+                bCa = NTSCStr(dt.Rows(0)!dt_gestca) = "S" AndAlso Not bCa2
                 bGestRID = NTSCStr(dt.Rows(0)!dt_gestrid) = "S"
             End If
             LeggiOpzioni()

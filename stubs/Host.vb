@@ -176,7 +176,7 @@ Namespace SytaVan
         Public Function MsgBoxInfoYesNo_DefYes(ByVal strText As String) As DialogResult
             Return Box(strText, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, DialogResult.Yes)
         End Function
-        Public Function MsgBoxInfoYesNo_DefNo(ByVal strText As String) As DialogResult
+        Public Overridable Function MsgBoxInfoYesNo_DefNo(ByVal strText As String) As DialogResult
             Return Box(strText, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, DialogResult.No)
         End Function
     End Class

@@ -16,22 +16,14 @@ Public Class AnaliticaTests
         File.WriteAllText(frm.edFileIncPag.Text, RECORDS)
     End Sub
 
-    Private Sub Anteprima(ByVal azione As Action(Of FRMTXICPG))
-        Rispondi(Of FRMTXICPG)(azione)
-        frm.cmdFileIncPag_Click(Nothing, Nothing)
-        frm.Close()
-        If ErroreRisposta IsNot Nothing Then Throw ErroreRisposta
-    End Sub
-
     <Fact>
     Public Sub DettaglioDaRipartizioneOCompilatoNellaFinestraHost()
         Dim vImporti() As Object = Nothing
-        Anteprima(Sub(f)
+        Anteprima(frm, Sub(f)
                       vImporti = Array.ConvertAll(f.dsIcpg.Tables("PRIANA2FULL").Select(), Function(r) r("pa2_importo"))
                       Assert.Empty(f.dsIcpg.Tables("PRIANAFULL").Rows)
                       f.tlbElabora.PerformClick()
-                      f.grPngr.CurrentCell = f.grPngr.Rows(2).Cells(0)
-                      f.ActiveControl = f.grPngr
+                      Riga(f, 2)
                       Rispondi(Of HostProgramForm)(Sub(p)
                                                        Dim dt As DataTable = CType(p.oParam.ctlPar1, DataSet).Tables("PRIANA2")
                                                        dt.Rows.Add(#12/15/2026#, 2, 1, 300, 300D)
@@ -49,7 +41,7 @@ Public Class AnaliticaTests
     <Fact>
     Public Sub ImportoCheNonQuadraBloccaDateDiverseAvvisano()
         Dim bAvviso As Boolean = False
-        Anteprima(Sub(f)
+        Anteprima(frm, Sub(f)
                       f.dsIcpg.Tables("PRIANA2FULL").Rows(0)("pa2_importo") = 250D
                       f.dsIcpg.Tables("PRIANA2FULL").Rows.Add(#12/15/2026#, 2, 1, 300, 300D)
                       f.tlbElabora.PerformClick()
@@ -64,5 +56,32 @@ Public Class AnaliticaTests
         Assert.Contains("non quadra con l'importo definito in analitica", Log(oApp))
         Assert.True(bAvviso)
         Assert.Equal(3L, CLng(HostDb.Query("SELECT COUNT(*) FROM priana").Rows(0)(0)))
+    End Sub
+
+    ''' <summary>A user who answers yes to the carry-over question.</summary>
+    Private Class AppCheRispondeSi
+        Inherits CLE__APP
+        Public Sub New()
+            MyBase.New("DEMO2", "admin", Cartella)
+            Batch = True
+        End Sub
+        Public Overrides Function MsgBoxInfoYesNo_DefNo(ByVal strText As String) As DialogResult
+            Return DialogResult.Yes
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub DateDiCompetenzaVariateVannoSulDettaglioSoloSeConfermato()
+        Dim vDate As New List(Of Object)
+        For Each frmDitta As FRMTXIEDF In {frm, Apri(New AppCheRispondeSi)}
+            frmDitta.edFileIncPag.Text = frm.edFileIncPag.Text
+            Anteprima(frmDitta, Sub(f)
+                                    Riga(f, 0)("pn_datini") = #1/1/2027#
+                                    f.ControllaSeDateCompetenzaVariate()
+                                    vDate.Add(f.dsIcpg.Tables("PRIANA2FULL").Rows(0)("pa2_datini"))
+                                    f.Close()
+                                End Sub)
+        Next
+        Assert.Equal(New Object() {DBNull.Value, #1/1/2027#}, vDate.ToArray)
     End Sub
 End Class

@@ -54,7 +54,7 @@ Public Class EsportazioniTests
         frm.ckNonAggDataPDC.Checked = True
         frm.cmdExpPDC_Click(Nothing, Nothing)
         Dim vRighe() As String = File.ReadAllLines(strFile)
-        Assert.Equal(7, vRighe.Length)
+        Assert.Equal(12, vRighe.Length)
         Assert.Equal("DEMO1;11010001;Rossi Mario S.r.l.;C;01234567890", vRighe(0))
         Assert.Equal("01/01/1900", frm.edDataPDC.Text)
 
@@ -73,13 +73,13 @@ Public Class EsportazioniTests
         frm.ckBO.Checked = False
         frm.ckOR.Checked = False
         Dim vRighe() As String = EsportaScadenze()
-        Assert.Equal(5, vRighe.Length)
+        Assert.Equal(8, vRighe.Length)
         Assert.Contains("DEMO1;C;11010001;Rossi Mario S.r.l.;31/01/2027;1220.00;2026;;101;30/11/2026;101;RD;;;;;;", vRighe)
         frm.ckBO.Checked = True
-        Assert.Equal(6, EsportaScadenze().Length)
+        Assert.Equal(9, EsportaScadenze().Length)
         frm.ckOR.Checked = True
         vRighe = EsportaScadenze()
-        Assert.Equal(7, vRighe.Length)
+        Assert.Equal(10, vRighe.Length)
         Assert.Contains(vRighe, Function(r) r.Contains(";OR;"))
         Assert.Equal("", frm.oCleIedf.strLogIedf)
         frm.Close()
@@ -90,12 +90,12 @@ Public Class EsportazioniTests
         Opzione("ExportAncheContoEffetti", "SiTABPECG")
         Opzione("ExportAncheContoEffettiNote", "Effetti in portafoglio")
         Dim vRighe() As String = EsportaScadenze()
-        Assert.Equal(6, vRighe.Length)
+        Assert.Equal(9, vRighe.Length)
         Assert.Contains("DEMO1;E;14020001;Effetti attivi;31/01/2027;1220.00;2026;;101;30/11/2026;101;RB;;Effetti in portafoglio;;;;", vRighe)
         Opzione("ExportAncheContoEffetti", "SiSCADEN")
         Assert.Equal(vRighe, EsportaScadenze())
         Opzione("ExportAncheContoEffetti", "No")
-        Assert.Equal(5, EsportaScadenze().Length)
+        Assert.Equal(8, EsportaScadenze().Length)
         frm.Close()
     End Sub
 
@@ -105,7 +105,7 @@ Public Class EsportazioniTests
         Opzione("RiportaDescrScadenSuNote", "-1")
         Opzione("EsportaNumCommessa", "-1")
         Dim vRighe() As String = EsportaScadenze()
-        Assert.Equal(4, vRighe.Length)
+        Assert.Equal(7, vRighe.Length)
         Assert.Contains("DEMO1;C;11010001;Rossi Mario S.r.l.;31/01/2027;1220.00;2026;;101;30/11/2026;101;RD;;Fattura 101 rata 1;IT60X0542811101000000123456;MND-0001;15/01/2025;1", vRighe)
         Assert.Contains("conto 11010002 partita 2026//60 non esportata", frm.oCleIedf.strLogIedf)
         Assert.Contains("con segnalazioni", Log(oApp))
@@ -161,7 +161,7 @@ Public Class EsportazioniTests
         oBatch.AvvioProgrammaParametri = strBub
         Dim frmB As FRMTXIEDF = Apri(oBatch)
         Assert.False(frmB.Visible)
-        Assert.Equal(7, File.ReadAllLines(strPdc).Length)
-        Assert.Equal(6, File.ReadAllLines(strSca).Length)
+        Assert.Equal(12, File.ReadAllLines(strPdc).Length)
+        Assert.Equal(9, File.ReadAllLines(strSca).Length)
     End Sub
 End Class

@@ -55,6 +55,21 @@ Public Module Helpers
         tm.Start()
     End Sub
 
+    ''' <summary>Imports the file of frm's field through cmdFileIncPag; the preview FRMTXICPG gets the action.</summary>
+    Public Sub Anteprima(ByVal frm As FRMTXIEDF, ByVal azione As Action(Of FRMTXICPG))
+        Rispondi(Of FRMTXICPG)(azione)
+        frm.cmdFileIncPag_Click(Nothing, Nothing)
+        frm.Close()
+        If ErroreRisposta IsNot Nothing Then Throw ErroreRisposta
+    End Sub
+
+    ''' <summary>Focuses the preview's grid row n, as a user's click does, and returns it.</summary>
+    Public Function Riga(ByVal f As FRMTXICPG, ByVal n As Integer) As DataRow
+        f.ActiveControl = f.grPngr
+        f.grPngr.CurrentCell = f.grPngr.Rows(n).Cells(0)
+        Return f.grvPngr.NTSGetCurrentDataRow
+    End Function
+
     Public Function Log(ByVal oApp As CLE__APP) As String
         Return If(File.Exists(oApp.ErrorLogFile), File.ReadAllText(oApp.ErrorLogFile), "")
     End Function
