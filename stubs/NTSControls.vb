@@ -318,7 +318,6 @@ Namespace SytaVan
             AddHandler CellFormatting, AddressOf ColoraCella
             AddHandler CurrentCellChanged, AddressOf CambioRiga
             AddHandler CellValueChanged, AddressOf CambioValore
-            AddHandler RowValidating, AddressOf ValidazioneRiga
             AddHandler DataError, Sub(s, e) e.ThrowException = False
         End Sub
 
@@ -329,27 +328,40 @@ Namespace SytaVan
         End Property
 
         Private nLastRow As Integer = -1
+        Friend nRigaInAggiornamento As Integer = -1
 
         Private Sub CambioRiga(ByVal sender As Object, ByVal e As EventArgs)
             Dim nRow As Integer = View.FocusedRowHandle
             If nRow = nLastRow Then Return
             Dim nPrev As Integer = nLastRow
             nLastRow = nRow
+            AggiornaRiga(nPrev)
             View.OnFocusedRowChanged(New DevExpress.XtraGrid.Views.Base.FocusedRowChangedEventArgs(nPrev, nRow))
         End Sub
 
         Private Sub CambioValore(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+            ' The value reaches the data row before the handlers see it, so the row counts as changed.
+            Dim drv As DataRowView = TryCast(Rows(e.RowIndex).DataBoundItem, DataRowView)
+            If drv IsNot Nothing AndAlso drv.IsEdit Then drv.EndEdit()
             Dim oCol As DevExpress.XtraGrid.Columns.GridColumn = View.Columns.Find(Function(c) c.GridViewColumn Is Columns(e.ColumnIndex))
             View.OnCellValueChanged(New DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs(e.RowIndex, oCol, Rows(e.RowIndex).Cells(e.ColumnIndex).Value))
         End Sub
 
-        Private Sub ValidazioneRiga(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs)
-            If Not IsCurrentRowDirty Then Return
-            CommitEdit(DataGridViewDataErrorContexts.Commit)
-            Dim ea As New DevExpress.XtraGrid.Views.Base.RowAllowEventArgs(e.RowIndex)
-            View.OnBeforeRowUpdate(ea)
-            e.Cancel = Not ea.Allow
+        ' A row left with changes raises BeforeRowUpdate, with that row current in the view while it
+        ' runs; once the grid has moved, since its handlers may reload the rows.
+        Private Sub AggiornaRiga(ByVal nRiga As Integer)
+            If nRiga < 0 OrElse nRiga >= Rows.Count Then Return
+            Dim drv As DataRowView = TryCast(Rows(nRiga).DataBoundItem, DataRowView)
+            If drv Is Nothing OrElse drv.Row.RowState <> DataRowState.Modified Then Return
+            BeginInvoke(Sub()
+                            nRigaInAggiornamento = nRiga
+                            Try
+                                View.OnBeforeRowUpdate(New DevExpress.XtraGrid.Views.Base.RowAllowEventArgs(nRiga))
+                            Finally
+                                nRigaInAggiornamento = -1
+                            End Try
+                        End Sub)
         End Sub
 
         ' Colours a cell from the row's backcolor_<column> value, where AddColumnBackColor asked for it.
@@ -391,7 +403,8 @@ Namespace SytaVan
 
         Public Function NTSGetCurrentDataRow() As DataRow
             If GridControl Is Nothing OrElse GridControl.CurrentRow Is Nothing Then Return Nothing
-            Dim drv As DataRowView = TryCast(GridControl.CurrentRow.DataBoundItem, DataRowView)
+            Dim nRiga As Integer = CType(GridControl, NTSGrid).nRigaInAggiornamento
+            Dim drv As DataRowView = TryCast(If(nRiga >= 0, GridControl.Rows(nRiga), GridControl.CurrentRow).DataBoundItem, DataRowView)
             If drv Is Nothing Then Return Nothing
             Return drv.Row
         End Function
