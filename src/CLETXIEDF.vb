@@ -413,7 +413,8 @@ Public Class CLETXIEDF
     End Function
 
     ''' <summary>In one transaction: the registrations without errors into the ledger, their due dates
-    ''' closed or reduced, the balances updated. False, with nothing written, when anything fails.</summary>
+    ''' closed or reduced (placeholders written settled), their deferred-VAT collections and withholdings,
+    ''' the analytic detail, the balances updated. False, with nothing written, when anything fails.</summary>
     Public Overridable Function SalvaDatiImportati(ByVal strDitta As String, ByRef ds As DataSet) As Boolean
         Dim cn As Common.DbConnection = Nothing
         Dim tr As Common.DbTransaction = Nothing
