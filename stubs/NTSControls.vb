@@ -330,6 +330,11 @@ Namespace SytaVan
         Private nLastRow As Integer = -1
         Friend nRigaInAggiornamento As Integer = -1
 
+        ''' <summary>The data row behind grid row n, Nothing when it has none.</summary>
+        Friend Function RigaDati(ByVal n As Integer) As DataRowView
+            Return TryCast(Rows(n).DataBoundItem, DataRowView)
+        End Function
+
         Private Sub CambioRiga(ByVal sender As Object, ByVal e As EventArgs)
             Dim nRow As Integer = View.FocusedRowHandle
             If nRow = nLastRow Then Return
@@ -342,7 +347,7 @@ Namespace SytaVan
         Private Sub CambioValore(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
             ' The value reaches the data row before the handlers see it, so the row counts as changed.
-            Dim drv As DataRowView = TryCast(Rows(e.RowIndex).DataBoundItem, DataRowView)
+            Dim drv As DataRowView = RigaDati(e.RowIndex)
             If drv IsNot Nothing AndAlso drv.IsEdit Then drv.EndEdit()
             Dim oCol As DevExpress.XtraGrid.Columns.GridColumn = View.Columns.Find(Function(c) c.GridViewColumn Is Columns(e.ColumnIndex))
             View.OnCellValueChanged(New DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs(e.RowIndex, oCol, Rows(e.RowIndex).Cells(e.ColumnIndex).Value))
@@ -352,7 +357,7 @@ Namespace SytaVan
         ' runs; once the grid has moved, since its handlers may reload the rows.
         Private Sub AggiornaRiga(ByVal nRiga As Integer)
             If nRiga < 0 OrElse nRiga >= Rows.Count Then Return
-            Dim drv As DataRowView = TryCast(Rows(nRiga).DataBoundItem, DataRowView)
+            Dim drv As DataRowView = RigaDati(nRiga)
             If drv Is Nothing OrElse drv.Row.RowState <> DataRowState.Modified Then Return
             BeginInvoke(Sub()
                             nRigaInAggiornamento = nRiga
@@ -369,7 +374,7 @@ Namespace SytaVan
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse View Is Nothing Then Return
             Dim strCol As String = "backcolor_" & Columns(e.ColumnIndex).DataPropertyName
             If Not View.lstBackColor.Contains(strCol) Then Return
-            Dim drv As DataRowView = TryCast(Rows(e.RowIndex).DataBoundItem, DataRowView)
+            Dim drv As DataRowView = RigaDati(e.RowIndex)
             If drv Is Nothing OrElse Not drv.Row.Table.Columns.Contains(strCol) Then Return
             Dim nColor As Integer = CLN__STD.NTSCInt(drv(strCol))
             If nColor <> -1 AndAlso nColor <> 0 Then e.CellStyle.BackColor = Color.FromArgb(nColor)
@@ -403,8 +408,8 @@ Namespace SytaVan
 
         Public Function NTSGetCurrentDataRow() As DataRow
             If GridControl Is Nothing OrElse GridControl.CurrentRow Is Nothing Then Return Nothing
-            Dim nRiga As Integer = CType(GridControl, NTSGrid).nRigaInAggiornamento
-            Dim drv As DataRowView = TryCast(If(nRiga >= 0, GridControl.Rows(nRiga), GridControl.CurrentRow).DataBoundItem, DataRowView)
+            Dim gr As NTSGrid = CType(GridControl, NTSGrid)
+            Dim drv As DataRowView = gr.RigaDati(If(gr.nRigaInAggiornamento >= 0, gr.nRigaInAggiornamento, gr.CurrentRow.Index))
             If drv Is Nothing Then Return Nothing
             Return drv.Row
         End Function
