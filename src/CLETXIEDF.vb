@@ -301,11 +301,12 @@ Public Class CLETXIEDF
                     dr!pn_escomp = nAnno : dr!pn_opnome = oApp.User.Nome : dr!pn_ultagg = Now
                     dr!xx_flci = " " : dr!xx_flagritenuta = " " : dr!xx_flagnotula = " " : dr!xx_spezzascad = "N" : dr!xx_creascadenza = "N" : dr!xx_ivadifferita = " "
                     dr!pn_iednumregr = 0 : dr!pn_iedrigaregr = 0 : dr!xx_codcacad = 0 : dr!xx_codcacaa = 0 : dr!xx_scadid = 0
-                    dt = HostDb.Query("SELECT an_descr1, an_accperi, an_flci, an_codcacad, an_codcacaa FROM anagra WHERE codditt=@p0 AND an_conto=@p1", strDitta, nConto)
+                    dt = HostDb.Query("SELECT an_descr1, an_accperi, an_flci, an_codcacad, an_codcacaa, an_ritenuta FROM anagra WHERE codditt=@p0 AND an_conto=@p1", strDitta, nConto)
                     If (bCa Or bCa2) AndAlso dt.Rows.Count > 0 AndAlso NTSCStr(dt.Rows(0)!an_flci) = "S" Then
                         dr!xx_flci = "1" : dr!xx_codcacad = dt.Rows(0)!an_codcacad : dr!xx_codcacaa = dt.Rows(0)!an_codcacaa
                     End If
                     dr!xx_accperi = If(dt.Rows.Count > 0, NTSCStr(dt.Rows(0)!an_accperi), "N")
+                    Dim bRitenuta As Boolean = dt.Rows.Count > 0 AndAlso NTSCStr(dt.Rows(0)!an_ritenuta) <> "N"
                     dr!xx_conto = If(dt.Rows.Count > 0, NTSCStr(dt.Rows(0)!an_descr1), "")
                     dt = HostDb.Query("SELECT an_descr1 FROM anagra WHERE codditt=@p0 AND an_conto=@p1", strDitta, nControp)
                     dr!xx_controp = If(dt.Rows.Count > 0, NTSCStr(dt.Rows(0)(0)), "")
@@ -333,7 +334,7 @@ Public Class CLETXIEDF
                         dr!xx_errore = If(nRiga = 1, strErrore, "")
                     End If
                     dtPn.Rows.Add(dr)
-                    If nRiga = 1 AndAlso NTSCStr(dr!xx_conto) <> "" Then RitenutaIvaDiff(dr, bIncasso)
+                    If nRiga = 1 AndAlso NTSCStr(dr!xx_conto) <> "" Then RitenutaIvaDiff(dr, bIncasso, bRitenuta)
                     If NTSCStr(dr!xx_flci) = "1" Then RipartizioneCA(dr)
                     dtSaldi.Rows.Add(dDatreg, dr!pn_numreg, nConto, nAnno, dr!pn_dare, dr!pn_avere)
                 Next
@@ -349,11 +350,10 @@ Public Class CLETXIEDF
     ''' <summary>A payment to a supplier subject to withholding waits for its withholding (PAGCOMP with
     ''' rtp_progr 0), and is a fee note's when an open fee note has its document number; a collection
     ''' with the deferred-VAT causale is linked to the customer's invoice of its document number.</summary>
-    Private Sub RitenutaIvaDiff(ByVal dr As DataRow, ByVal bIncasso As Boolean)
+    Private Sub RitenutaIvaDiff(ByVal dr As DataRow, ByVal bIncasso As Boolean, ByVal bRitenuta As Boolean)
         Dim dt As DataTable
         If Not bIncasso Then
-            dt = HostDb.Query("SELECT an_ritenuta FROM anagra WHERE codditt=@p0 AND an_conto=@p1", dr!codditt, dr!pn_conto)
-            If NTSCStr(dt.Rows(0)(0)) = "N" Then Return
+            If Not bRitenuta Then Return
             dr!xx_flagritenuta = "S"
             dr.Table.DataSet.Tables("PAGCOMP").Rows.Add(dr!pn_datreg, dr!pn_numreg, dr!pn_riga, 0)
             dt = HostDb.Query("SELECT ri_progr FROM ritenute WHERE codditt=@p0 AND ri_conto=@p1 AND ri_notula='S' AND ri_numdoc=@p2 AND ri_pagato < ri_totale", dr!codditt, dr!pn_conto, dr!pn_numdoc)
