@@ -34,8 +34,8 @@ Public Class AnaliticaTests
                   End Sub)
         Assert.Equal(New Object() {300D, 200D}, vImporti)
         Assert.Contains("richiede la compilazione della contabilità analitica", Log(oApp))
-        Assert.Equal(3L, CLng(HostDb.Query("SELECT COUNT(*) FROM priana WHERE pa_doppia='S'").Rows(0)(0)))
-        Assert.Equal(300D, CDec(HostDb.Query("SELECT pa_importo FROM priana WHERE pa_numreg=2").Rows(0)(0)))
+        Assert.Equal(3L, CLng(Valore("SELECT COUNT(*) FROM priana WHERE pa_doppia='S'")))
+        Assert.Equal(300D, CDec(Valore("SELECT pa_importo FROM priana WHERE pa_numreg=2")))
     End Sub
 
     <Fact>
@@ -55,7 +55,7 @@ Public Class AnaliticaTests
                   End Sub)
         Assert.Contains("non quadra con l'importo definito in analitica", Log(oApp))
         Assert.True(bAvviso)
-        Assert.Equal(3L, CLng(HostDb.Query("SELECT COUNT(*) FROM priana").Rows(0)(0)))
+        Assert.Equal(3L, CLng(Valore("SELECT COUNT(*) FROM priana")))
     End Sub
 
     ''' <summary>A user who answers yes to the carry-over question.</summary>

@@ -70,6 +70,11 @@ Public Module Helpers
         Return f.grvPngr.NTSGetCurrentDataRow
     End Function
 
+    ''' <summary>The first value that the query returns.</summary>
+    Public Function Valore(ByVal strSql As String) As Object
+        Return HostDb.Query(strSql).Rows(0)(0)
+    End Function
+
     Public Function Log(ByVal oApp As CLE__APP) As String
         Return If(File.Exists(oApp.ErrorLogFile), File.ReadAllText(oApp.ErrorLogFile), "")
     End Function

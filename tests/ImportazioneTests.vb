@@ -32,10 +32,6 @@ Public Class ImportazioneTests
         Return bAperta
     End Function
 
-    Private Shared Function Valore(ByVal strSql As String) As Object
-        Return HostDb.Query(strSql).Rows(0)(0)
-    End Function
-
     <Fact>
     Public Sub ElaboraSalvaLeRegistrazioniBuoneEArchiviaIlFile()
         Dim vErrori() As String = Nothing, vSpezza() As String = Nothing

@@ -25,10 +25,6 @@ Public Class RitenuteIvaDiffTests
         File.WriteAllLines(frm.edFileIncPag.Text, Array.ConvertAll(vIndici, Function(i) vRecord(i)))
     End Sub
 
-    Private Shared Function Valore(ByVal strSql As String) As Object
-        Return HostDb.Query(strSql).Rows(0)(0)
-    End Function
-
     <Fact>
     Public Sub SelezioneNotulaAgganciaLaRitenutaEdElaboraProcede()
         Dim nAperte As Integer = 0, dProposta As Decimal = 0
