@@ -404,6 +404,8 @@ Partial Public Class FRMTXIEDF
             ' The entity keeps its own company code, which the journal print reads. It must be
             ' updated together with DittaCorrente.
             oCleIedf.strDittaCorrente = strDitta
+            ' A new company brings its own company data and options.
+            If blnDittaChanged Then oCleIedf.InitExt(strDitta)
 
             Text = oMenu.SetCaptionDitt(DittaCorrente, Text)
             'Ripristino il valore di default delle combo

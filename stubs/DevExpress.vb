@@ -154,6 +154,8 @@ Namespace DevExpress.XtraEditors
     Public Class TextEdit
         Inherits TextBox
         Public Event EditValueChanged As EventHandler
+        Private strValue As String = ""
+        Private bInCode As Boolean
 
         Public Sub New()
             Properties = New DevExpress.XtraEditors.Repository.RepositoryItem(Me)
@@ -170,8 +172,41 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(ByVal value As String)
+                bInCode = True
+                Try
+                    MyBase.Text = value
+                Finally
+                    bInCode = False
+                End Try
+            End Set
+        End Property
+
+        ''' <summary>True where the value changes when it is committed (the field is left or the text is
+        ''' set in code) rather than at each keystroke, as in a numeric editor.</summary>
+        Protected Overridable ReadOnly Property CommitsOnLeave As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
             MyBase.OnTextChanged(e)
+            If bInCode OrElse Not CommitsOnLeave Then CommitValue(e)
+        End Sub
+
+        Protected Overrides Sub OnValidated(ByVal e As EventArgs)
+            CommitValue(e)
+            MyBase.OnValidated(e)
+        End Sub
+
+        Private Sub CommitValue(ByVal e As EventArgs)
+            If Text = strValue Then Return
+            strValue = Text
             RaiseEvent EditValueChanged(Me, e)
         End Sub
     End Class
@@ -545,7 +580,27 @@ Namespace DevExpress.XtraBars
         Implements ISupportInitialize
         Public Property AllowCustomization As Boolean
         Public Property MaxItemId As Integer
+        Private ctlForm As Control
+
+        ''' <summary>The form whose keys reach the items' shortcuts.</summary>
         Public Property Form As Control
+            Get
+                Return ctlForm
+            End Get
+            Set(ByVal value As Control)
+                ctlForm = value
+                AddHandler value.KeyDown, AddressOf ShortcutPressed
+            End Set
+        End Property
+
+        ' An enabled, visible item whose ItemShortcut is pressed in its form raises ItemClick as a click does.
+        Private Sub ShortcutPressed(ByVal sender As Object, ByVal e As KeyEventArgs)
+            Dim oItem As BarItem = Items.Find(Function(i) i.ItemShortcut IsNot Nothing AndAlso i.ItemShortcut.Key = e.KeyData AndAlso i.Enabled AndAlso i.Visible)
+            If oItem Is Nothing Then Return
+            e.Handled = True
+            e.SuppressKeyPress = True
+            oItem.PerformClick()
+        End Sub
         Public ReadOnly Property Bars As New List(Of Bar)
         Public ReadOnly Property Items As New List(Of BarItem)
         Public ReadOnly Property DockControls As New DockControlList

@@ -538,6 +538,14 @@ Namespace SytaVan
             End If
         End Sub
 
+        ''' <summary>F1 is the host's help of the program: the stand-in names the program it would open.</summary>
+        Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+            MyBase.OnKeyDown(e)
+            If e.KeyCode <> Keys.F1 OrElse e.Handled OrElse oApp Is Nothing Then Return
+            e.Handled = True
+            oApp.MsgBoxInfo("Guida del programma " & Name & " (stand-in: la guida dell'host non è disponibile).")
+        End Sub
+
         Private Sub TrackFocus(ByVal ctl As Control)
             For Each c As Control In ctl.Controls
                 AddHandler c.Enter, Sub(s, ev) If Not TypeOf CType(s, Control).Parent Is DataGridView Then ctlLastFocus = CType(s, Control)

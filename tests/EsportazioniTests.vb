@@ -49,6 +49,30 @@ Public Class EsportazioniTests
     End Sub
 
     <Fact>
+    Public Sub ContoStornoDigitatoSiCercaAllUscitaDalCampo()
+        Dim vVisti As New List(Of String)
+        Rispondi(Of FRMTXOPZI)(Sub(f)
+                                   f.NtsTabControl1.SelectedTabPage = f.NtsTabPage3
+                                   vVisti.Add(f.lbIvaEsigDiffDesContoStorno.Text)
+                                   For Each strCodice As String In {"99", "26010001"}
+                                       f.edIvaEsigDiffContoStorno.Focus()
+                                       f.edIvaEsigDiffContoStorno.Text = ""
+                                       For Each c As Char In strCodice
+                                           f.edIvaEsigDiffContoStorno.AppendText(c)
+                                       Next
+                                       f.edCommessaAutoCA.Focus()
+                                       vVisti.Add(f.edIvaEsigDiffContoStorno.Text & " " & f.lbIvaEsigDiffDesContoStorno.Text)
+                                   Next
+                                   f.cmdOk.PerformClick()
+                               End Sub)
+        frm.tlbOpzioni.PerformClick()
+        frm.Close()
+        Assert.Equal({"Erario c/IVA vendite", "0 ", "26010001 IVA vendite in sospensione"}, vVisti)
+        Assert.Contains("Codice conto '99'", Log(oApp))
+        Assert.Equal("26010001", HostDb.GetSetting("BSTXIEDF", "OPZIONI", "DEMO1", "ContoStornoEsigibilitaDifferita", ""))
+    End Sub
+
+    <Fact>
     Public Sub EsportaPianoDeiContiTuttoOSoloIModificati()
         frm.edExpPDCFile.Text = strFile
         frm.ckNonAggDataPDC.Checked = True

@@ -66,6 +66,8 @@ Public Class FRMTXIEDFTests
         frm.tlbCambioDitta.PerformClick()
         Assert.Equal("DEMO2", frm.DittaCorrente)
         Assert.Equal("DEMO2", frm.oCleIedf.strDittaCorrente)
+        ' The entity reads the new company's data and options: double-entry analytic, no RID, no deferred VAT.
+        Assert.Equal({False, True, False, -1, 0}, {frm.oCleIedf.bCa, frm.oCleIedf.bCa2, frm.oCleIedf.bGestRID, frm.oCleIedf.nIvaDiff, frm.oCleIedf.nContoAutonomi})
         Assert.EndsWith("[DEMO2]", frm.Text)
         frm.Close()
 
