@@ -432,6 +432,7 @@ Namespace SytaVan
             If strCaption <> "" Then frm.Text = strCaption
             If bModal Then
                 frm.ShowDialog()
+                frm.Dispose()
             Else
                 frm.Show()
             End If
@@ -440,14 +441,17 @@ Namespace SytaVan
     End Class
 
     ''' <summary>The plain window of a host program that is not in this module: names it, lists the
-    ''' parameters it got and, for the analytic programs, shows their working table for editing.
-    ''' Conferma sets bPar1 True, Annulla False.</summary>
+    ''' parameters it got and, for the analytic programs, shows their working table for editing: the
+    ''' user types a row's detail, its keys (registration date, number and line) come from the
+    ''' parameters. Conferma sets bPar1 True and writes the rows back to the table, Annulla sets it False.</summary>
     Public Class HostProgramForm
         Inherits Form
         Public ReadOnly oParam As CLE__CLDP
         Public ReadOnly grDati As DataGridView
         Public ReadOnly cmdConferma As New Button With {.Text = "&Conferma", .DialogResult = DialogResult.OK, .Name = "cmdConferma"}
         Public ReadOnly cmdAnnulla As New Button With {.Text = "&Annulla", .DialogResult = DialogResult.Cancel, .Name = "cmdAnnulla"}
+        Private ReadOnly dtDati As DataTable
+        Private ReadOnly strP As String = ""
 
         Public Sub New(ByVal strProg As String, ByVal oPar As CLE__CLDP)
             oParam = If(oPar, New CLE__CLDP)
@@ -464,7 +468,20 @@ Namespace SytaVan
             Dim pn As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 34, .FlowDirection = FlowDirection.RightToLeft}
             pn.Controls.AddRange(New Control() {cmdAnnulla, cmdConferma})
             If strTab <> "" AndAlso TypeOf oParam.ctlPar1 Is DataSet AndAlso CType(oParam.ctlPar1, DataSet).Tables.Contains(strTab) Then
-                grDati = New DataGridView With {.Dock = DockStyle.Fill, .DataSource = CType(oParam.ctlPar1, DataSet).Tables(strTab), .Name = "grDati"}
+                ' The grid is unbound: it holds the detail's own columns as text, the keys stay out of it.
+                dtDati = CType(oParam.ctlPar1, DataSet).Tables(strTab)
+                strP = If(strTab = "PRIANA2", "pa2_", "pa_")
+                grDati = New DataGridView With {.Dock = DockStyle.Fill, .Name = "grDati", .AllowUserToAddRows = True}
+                For Each dc As DataColumn In dtDati.Columns
+                    If Not IsChiave(dc.ColumnName) Then grDati.Columns.Add(dc.ColumnName, dc.ColumnName)
+                Next
+                For Each dr As DataRow In dtDati.Rows
+                    Dim v(grDati.Columns.Count - 1) As Object
+                    For Each c As DataGridViewColumn In grDati.Columns
+                        v(c.Index) = CLN__STD.NTSCStr(dr(c.Name))
+                    Next
+                    grDati.Rows.Add(v)
+                Next
                 Controls.Add(grDati)
             End If
             Controls.Add(tb)
@@ -473,9 +490,29 @@ Namespace SytaVan
             CancelButton = cmdAnnulla
         End Sub
 
+        Private Function IsChiave(ByVal strCol As String) As Boolean
+            Return strCol = strP & "datreg" OrElse strCol = strP & "numreg" OrElse strCol = strP & "riga"
+        End Function
+
         Protected Overrides Sub OnFormClosing(ByVal e As FormClosingEventArgs)
-            If grDati IsNot Nothing Then grDati.EndEdit()
             oParam.bPar1 = (DialogResult = DialogResult.OK)
+            If grDati IsNot Nothing AndAlso oParam.bPar1 Then
+                grDati.EndEdit()
+                dtDati.Rows.Clear()
+                For Each r As DataGridViewRow In grDati.Rows
+                    If r.IsNewRow Then Continue For
+                    Dim dr As DataRow = dtDati.NewRow
+                    dr(strP & "datreg") = oParam.ctlPar3
+                    dr(strP & "numreg") = oParam.ctlPar4
+                    dr(strP & "riga") = CLN__STD.NTSCInt(oParam.ctlPar2)
+                    For Each c As DataGridViewColumn In grDati.Columns
+                        Dim str As String = CLN__STD.NTSCStr(r.Cells(c.Index).Value).Trim
+                        If str = "" Then Continue For
+                        If dtDati.Columns(c.Name).DataType Is GetType(Date) Then dr(c.Name) = CLN__STD.NTSCDate(str) Else dr(c.Name) = CLN__STD.NTSCDec(str)
+                    Next
+                    dtDati.Rows.Add(dr)
+                Next
+            End If
             MyBase.OnFormClosing(e)
         End Sub
     End Class

@@ -23,17 +23,24 @@ Public Class AnaliticaTests
                       vImporti = Array.ConvertAll(f.dsIcpg.Tables("PRIANA2FULL").Select(), Function(r) r("pa2_importo"))
                       Assert.Empty(f.dsIcpg.Tables("PRIANAFULL").Rows)
                       f.tlbElabora.PerformClick()
-                      Riga(f, 2)
-                      Rispondi(Of HostProgramForm)(Sub(p)
-                                                       Dim dt As DataTable = CType(p.oParam.ctlPar1, DataSet).Tables("PRIANA2")
-                                                       dt.Rows.Add(#12/15/2026#, 2, 1, 300, 300D)
-                                                       p.cmdConferma.PerformClick()
-                                                   End Sub)
-                      f.tlbContabAnalitica.PerformClick()
-                      f.tlbElabora.PerformClick()
+                      ' The detail typed in the host window's new row: dropped by Annulla, brought back by Conferma.
+                      For Each bConferma As Boolean In {False, True}
+                          Riga(f, 2)
+                          Rispondi(Of HostProgramForm)(Sub(p)
+                                                           For Each v() As String In {({"pa2_codcena", "300"}), ({"pa2_importo", "300"})}
+                                                               p.grDati.CurrentCell = p.grDati.Rows(0).Cells(v(0))
+                                                               p.grDati.BeginEdit(True)
+                                                               p.grDati.EditingControl.Text = v(1)
+                                                               p.grDati.EndEdit()
+                                                           Next
+                                                           If bConferma Then p.cmdConferma.PerformClick() Else p.cmdAnnulla.PerformClick()
+                                                       End Sub)
+                          f.tlbContabAnalitica.PerformClick()
+                          f.tlbElabora.PerformClick()
+                      Next
                   End Sub)
         Assert.Equal(New Object() {300D, 200D}, vImporti)
-        Assert.Contains("richiede la compilazione della contabilità analitica", Log(oApp))
+        Assert.Equal(2, Split(Log(oApp), "richiede la compilazione della contabilità analitica").Length - 1)
         Assert.Equal(3L, CLng(Valore("SELECT COUNT(*) FROM priana WHERE pa_doppia='S'")))
         Assert.Equal(300D, CDec(Valore("SELECT pa_importo FROM priana WHERE pa_numreg=2")))
     End Sub
