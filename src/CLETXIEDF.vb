@@ -316,7 +316,7 @@ Public Class CLETXIEDF
                         Case "I" : dr!pn_dtcomiva = dDatreg
                     End Select
                     If NTSCStr(dr!xx_conto) = "" Then
-                        dr!xx_errore = "errore - conto |" & nConto & "| inesistente"
+                        dr!xx_errore = "errore - conto " & nConto & " inesistente"
                     ElseIf nRiga = 1 AndAlso strErrore = "" Then
                         ' Scadenza aperta saldata dal movimento, per partita
                         dt = HostDb.Query("SELECT sc_id, sc_importo FROM scaden WHERE codditt=@p0 AND sc_conto=@p1 AND sc_annpar=@p2 AND sc_alfpar=@p3 AND sc_numpar=@p4 " &

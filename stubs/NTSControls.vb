@@ -340,13 +340,21 @@ Namespace SytaVan
             Return TryCast(Rows(n).DataBoundItem, DataRowView)
         End Function
 
+        ' While a row update runs, the grid's moves as its handlers reload the rows are no change of row.
         Private Sub CambioRiga(ByVal sender As Object, ByVal e As EventArgs)
             Dim nRow As Integer = View.FocusedRowHandle
-            If nRow = nLastRow Then Return
+            If nRow = nLastRow OrElse nRigaInAggiornamento >= 0 Then Return
             Dim nPrev As Integer = nLastRow
             nLastRow = nRow
             AggiornaRiga(nPrev)
             View.OnFocusedRowChanged(New DevExpress.XtraGrid.Views.Base.FocusedRowChangedEventArgs(nPrev, nRow))
+        End Sub
+
+        ' The focused row is announced again when the grid gets the focus, so that the handlers which
+        ' act only for the focused grid see the row that the binding focused before the form showed.
+        Protected Overrides Sub OnEnter(ByVal e As EventArgs)
+            MyBase.OnEnter(e)
+            If nLastRow >= 0 Then View.OnFocusedRowChanged(New DevExpress.XtraGrid.Views.Base.FocusedRowChangedEventArgs(nLastRow, nLastRow))
         End Sub
 
         Private Sub CambioValore(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)

@@ -47,7 +47,7 @@ Public Class ImportazioneTests
                                                                         End Sub)
                                            f.tlbElabora.PerformClick()
                                        End Sub))
-        Assert.Equal({"", "", "", "errore - conto |11019999| inesistente", "errore - scadenza non rilevata"}, vErrori)
+        Assert.Equal({"", "", "", "errore - conto 11019999 inesistente", "errore - scadenza non rilevata"}, vErrori)
         Assert.Equal({"N", "N", "S", "N", "N"}, vSpezza)
         Assert.Equal(6L, CLng(Valore("SELECT COUNT(*) FROM prinot WHERE codditt='DEMO1' AND pn_stampato='S'")))
         Assert.Equal("S", Valore("SELECT sc_saldato FROM scaden WHERE sc_numpar=102"))
@@ -82,6 +82,24 @@ Public Class ImportazioneTests
         Assert.Contains("annullare la seguente elaborazione", Log(oApp))
         Assert.True(File.Exists(strFile))
         Assert.Equal(0L, CLng(Valore("SELECT COUNT(*) FROM prinot")))
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PulsantiDellaRigaAFuocoAllAperturaEDopoUnaRigaModificata()
+        Dim vScadenza As New List(Of Boolean)
+        Anteprima(RECORDS & "DEMO1;I;15/12/2026;11010001;14010001;60.00;10;2026;;998;;;;Partita sconosciuta;0;0;0", Sub(f)
+                      vScadenza.Add(f.tlbScaden.Enabled)
+                      Riga(f, 8)
+                      vScadenza.Add(f.tlbScaden.Enabled)
+                      f.tlbScaden.PerformClick()
+                      vScadenza.Add(f.tlbScaden.Enabled)
+                      Riga(f, 10)
+                      Application.DoEvents()
+                      vScadenza.Add(f.tlbScaden.Enabled)
+                      f.Close()
+                  End Sub)
+        Assert.Equal({False, True, False, True}, vScadenza)
         frm.Close()
     End Sub
 
