@@ -503,7 +503,7 @@ Partial Class FRMTXICPG
         'FRMTXICPG
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.ClientSize = New System.Drawing.Size(984, 561)
+        Me.ClientSize = New System.Drawing.Size(1100, 561)
         Me.Controls.Add(Me.pnGrid)
         Me.Controls.Add(Me.barDockControlLeft)
         Me.Controls.Add(Me.barDockControlRight)

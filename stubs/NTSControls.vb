@@ -321,6 +321,7 @@ Namespace SytaVan
 
         Public Sub New()
             AddHandler CellFormatting, AddressOf ColoraCella
+            AddHandler CellFormatting, AddressOf TestoCombo
             AddHandler CurrentCellChanged, AddressOf CambioRiga
             AddHandler CellValueChanged, AddressOf CambioValore
             AddHandler DataError, Sub(s, e) e.ThrowException = False
@@ -391,6 +392,16 @@ Namespace SytaVan
             If drv Is Nothing OrElse Not drv.Row.Table.Columns.Contains(strCol) Then Return
             Dim nColor As Integer = CLN__STD.NTSCInt(drv(strCol))
             If nColor <> -1 AndAlso nColor <> 0 Then e.CellStyle.BackColor = Color.FromArgb(nColor)
+        End Sub
+
+        ' A combo cell shows the text of its value.
+        Private Sub TestoCombo(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs)
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse Not TypeOf Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then Return
+            Dim oCol As DataGridViewComboBoxColumn = CType(Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+            Dim drs() As DataRow = CType(oCol.DataSource, DataTable).Select(oCol.ValueMember & " = " & CLN__STD.CStrSQL(e.Value))
+            If drs.Length = 0 Then Return
+            e.Value = drs(0)(oCol.DisplayMember)
+            e.FormattingApplied = True
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
