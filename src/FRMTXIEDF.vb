@@ -277,6 +277,8 @@ Partial Public Class FRMTXIEDF
             lbElabora.Text = oApp.Tr(Me, 128230022698270527, "Nessuna elaborazione in corso.")
             '---
             Call LeggiDatiDitta()
+            ' No company (change cancelled or refused): the program is closing, nothing runs.
+            If DittaCorrente = "" Then Exit Sub
             '---
             blnStampaPDC = False
             blnStampaScad = False

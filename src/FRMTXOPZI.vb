@@ -448,12 +448,7 @@ Partial Public Class FRMTXOPZI
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Unlike the other lookups this one runs on EditValueChanged, so it fires on every value
-    ''' change, including the assignment during load. A stored account that no longer exists shows
-    ''' its error while the form is opening.
-    ''' </summary>
-    Public Overridable Sub edIvaEsigDiffContoStorno_EditValueChanged(sender As Object, e As EventArgs) Handles edIvaEsigDiffContoStorno.EditValueChanged
+    Public Overridable Sub edIvaEsigDiffContoStorno_ValidatedAndChanged(sender As Object, e As EventArgs) Handles edIvaEsigDiffContoStorno.ValidatedAndChanged
         Try
             'Apro tabella ed effettuo controlli
             If NTSCInt(edIvaEsigDiffContoStorno.Text) = 0 Then
@@ -469,6 +464,7 @@ Partial Public Class FRMTXOPZI
             Else
                 oApp.MsgBoxErr(oApp.Tr(Me, 128230027698272103, "Codice conto '|" & edIvaEsigDiffContoStorno.Text & "|' inserito in '|" & lbIvaEsigDiffContoStorno.Text & "|' inesistente!"))
                 edIvaEsigDiffContoStorno.Text = "0"
+                Me.lbIvaEsigDiffDesContoStorno.Text = ""
             End If
 
         Catch exc As Exception

@@ -154,8 +154,6 @@ Namespace DevExpress.XtraEditors
     Public Class TextEdit
         Inherits TextBox
         Public Event EditValueChanged As EventHandler
-        Private strValue As String = ""
-        Private bInCode As Boolean
 
         Public Sub New()
             Properties = New DevExpress.XtraEditors.Repository.RepositoryItem(Me)
@@ -172,41 +170,8 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
-        Public Overrides Property Text As String
-            Get
-                Return MyBase.Text
-            End Get
-            Set(ByVal value As String)
-                bInCode = True
-                Try
-                    MyBase.Text = value
-                Finally
-                    bInCode = False
-                End Try
-            End Set
-        End Property
-
-        ''' <summary>True where the value changes when it is committed (the field is left or the text is
-        ''' set in code) rather than at each keystroke, as in a numeric editor.</summary>
-        Protected Overridable ReadOnly Property CommitsOnLeave As Boolean
-            Get
-                Return False
-            End Get
-        End Property
-
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
             MyBase.OnTextChanged(e)
-            If bInCode OrElse Not CommitsOnLeave Then CommitValue(e)
-        End Sub
-
-        Protected Overrides Sub OnValidated(ByVal e As EventArgs)
-            CommitValue(e)
-            MyBase.OnValidated(e)
-        End Sub
-
-        Private Sub CommitValue(ByVal e As EventArgs)
-            If Text = strValue Then Return
-            strValue = Text
             RaiseEvent EditValueChanged(Me, e)
         End Sub
     End Class

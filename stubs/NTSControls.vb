@@ -80,11 +80,6 @@ Namespace SytaVan
     Public Class NTSTextBoxNum
         Inherits NTSTextBox
         Public Property NTSTabe As Integer
-        Protected Overrides ReadOnly Property CommitsOnLeave As Boolean
-            Get
-                Return True
-            End Get
-        End Property
         Public Sub NTSSetParamTabe(ByVal oMenu As CLE__MENU, ByVal strCaption As String, ByVal nTabe As Integer)
             NTSCaption = strCaption
             NTSTabe = nTabe

@@ -67,7 +67,7 @@ Public Class EsportazioniTests
                                End Sub)
         frm.tlbOpzioni.PerformClick()
         frm.Close()
-        Assert.Equal({"Erario c/IVA vendite", "0 ", "26010001 IVA vendite in sospensione"}, vVisti)
+        Assert.Equal({"", "0 ", "26010001 IVA vendite in sospensione"}, vVisti)
         Assert.Contains("Codice conto '99'", Log(oApp))
         Assert.Equal("26010001", HostDb.GetSetting("BSTXIEDF", "OPZIONI", "DEMO1", "ContoStornoEsigibilitaDifferita", ""))
     End Sub
@@ -187,5 +187,13 @@ Public Class EsportazioniTests
         Assert.False(frmB.Visible)
         Assert.Equal(12, File.ReadAllLines(strPdc).Length)
         Assert.Equal(9, File.ReadAllLines(strSca).Length)
+
+        ' A company without the module: the program closes and exports nothing.
+        File.Delete(strPdc)
+        File.Delete(strSca)
+        Dim oBatch3 As CLE__APP = NuovaApp("DEMO3")
+        oBatch3.AvvioProgrammaParametri = strBub
+        Apri(oBatch3)
+        Assert.False(File.Exists(strPdc) OrElse File.Exists(strSca))
     End Sub
 End Class
