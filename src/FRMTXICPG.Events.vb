@@ -198,7 +198,7 @@ Partial Public Class FRMTXICPG
 
         Dim eState As DataRowState
         Dim dtTest As DataTable
-        Dim myCo As Integer
+        Dim nConto As Integer
 
         Try
             If dtrT Is Nothing Then Return True
@@ -225,8 +225,8 @@ Partial Public Class FRMTXICPG
             'se il conto prevede la competenza economica coloro le date di competenza
             If CLN__STD.NTSCInt(dtrT.Item("pn_conto")) <> 0 Then
                 dtTest = New DataTable
-                myCo = CLN__STD.NTSCInt(dtrT.Item("pn_conto"))
-                If oMenu.ValCodiceDb(myCo.ToString, DittaCorrente, "ANAGRA", "N", "", dtTest, "", "", "") Then
+                nConto = CLN__STD.NTSCInt(dtrT.Item("pn_conto"))
+                If oMenu.ValCodiceDb(nConto.ToString, DittaCorrente, "ANAGRA", "N", "", dtTest, "", "", "") Then
                     If dtTest IsNot Nothing AndAlso dtTest.Rows.Count > 0 Then
                         ' Accrual dates are coloured only when an_accperi is neither "N" nor "V".
                         ' They turn green when ControllaDateCompEconomica passes and orange when

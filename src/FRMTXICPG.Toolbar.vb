@@ -185,20 +185,20 @@ Partial Public Class FRMTXICPG
             ' metto nel control4 parametro il numero della prima nota
             oCallParams.ctlPar4 = NTSCInt(dvLRow("pn_numreg"))
             ' l'eventuale recupero dell'id per il modulo TTASKS/TTPROESEC lo faccio solo se è il modulo di trouble ticketing é attivo
-            Dim iTtasksid As Integer = 0
             Dim iTtproesecid As Integer = 0
+            Dim iTtasksid As Integer = 0
             ' Both module bits must be set. Otherwise strOpen is sent as "0;0". The ids are
             ' reserved and released straight away, so only their numbers travel to the called
             ' form.
             If ((oMenu.ModuliDittaDitt(DittaCorrente) And 128) <> 0) And ((oMenu.ModuliDittaDitt(DittaCorrente) And 131072) <> 0) Then
-                iTtasksid = oMenu.GetTblInstId("TTPROESEC", False)
-                iTtproesecid = oMenu.GetTblInstId("TTTASKS", False)
+                iTtproesecid = oMenu.GetTblInstId("TTPROESEC", False)
+                iTtasksid = oMenu.GetTblInstId("TTTASKS", False)
                 ' libero l'instanceid 
-                oMenu.ResetTblInstId("TTPROESEC", False, iTtasksid)
-                oMenu.ResetTblInstId("TTTASKS", False, iTtproesecid)
+                oMenu.ResetTblInstId("TTPROESEC", False, iTtproesecid)
+                oMenu.ResetTblInstId("TTTASKS", False, iTtasksid)
             End If
             ' metto nel campo strOpen gli eventuali instanceid per l'apertura della maschera da chiamare
-            oCallParams.strOpen = iTtasksid.ToString & ";" & iTtproesecid.ToString
+            oCallParams.strOpen = iTtproesecid.ToString & ";" & iTtasksid.ToString
 
             ' A non-zero debit marks the line "D" and uses the debit amounts. Any other line,
             ' including one with both amounts zero, is sent as "A" with the credit amounts. The

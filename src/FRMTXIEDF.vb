@@ -218,7 +218,7 @@ Partial Public Class FRMTXIEDF
     Public Overridable Sub FRMTXIEDF_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim strPathAscDir As String = ""
         Dim strLine As String
-        Dim StrString As String()
+        Dim vCampi As String()
         Dim strErrore As String
         '
         Dim blnStampaPDC As Boolean
@@ -290,32 +290,32 @@ Partial Public Class FRMTXIEDF
                     strLine = oSR.ReadLine
                     ' Element 0 is the key and element 1 the value. A value that itself contains
                     ' "=" keeps only the part before its second "=".
-                    StrString = strLine.Split("="c)
+                    vCampi = strLine.Split("="c)
                     ' Keys are compared lowercased, so their case in the file does not matter.
                     ' Unrecognised keys are ignored.
-                    Select Case StrString(0).ToLower
+                    Select Case vCampi(0).ToLower
                         Case "optAllPDC".ToLower
                             ' "-1" means checked and any other value unchecked. This must match
                             ' what tlbGeneraBUB_ItemClick writes.
-                            optAllPDC.Checked = IIf(StrString(1) = "-1", True, False)
+                            optAllPDC.Checked = IIf(vCampi(1) = "-1", True, False)
                         Case "optNewModPDC".ToLower
-                            optNewModPDC.Checked = IIf(StrString(1) = "-1", True, False)
+                            optNewModPDC.Checked = IIf(vCampi(1) = "-1", True, False)
                         Case "ckNonAggDataPDC".ToLower
-                            ckNonAggDataPDC.Checked = IIf(StrString(1) = "-1", True, False)
+                            ckNonAggDataPDC.Checked = IIf(vCampi(1) = "-1", True, False)
                         Case "edDataPDC".ToLower
-                            edDataPDC.Text = NTSCStr(StrString(1))
+                            edDataPDC.Text = NTSCStr(vCampi(1))
                         Case "edExpPDCFile".ToLower
-                            edExpPDCFile.Text = NTSCStr(StrString(1))
+                            edExpPDCFile.Text = NTSCStr(vCampi(1))
                             ' Only a file key starts an export. Option keys on their own just set
                             ' the controls, so a file with only the scadenze section runs only
                             ' that export.
                             blnStampaPDC = True
                         Case "ckOR".ToLower
-                            ckOR.Checked = IIf(StrString(1) = "-1", True, False)
+                            ckOR.Checked = IIf(vCampi(1) = "-1", True, False)
                         Case "ckBO".ToLower
-                            ckBO.Checked = IIf(StrString(1) = "-1", True, False)
+                            ckBO.Checked = IIf(vCampi(1) = "-1", True, False)
                         Case "edExpScadFile".ToLower
-                            edExpScadFile.Text = NTSCStr(StrString(1))
+                            edExpScadFile.Text = NTSCStr(vCampi(1))
                             blnStampaScad = True
                     End Select
                 End While
@@ -741,21 +741,21 @@ Partial Public Class FRMTXIEDF
                         oParams.dPar1 = 1
                     End If
                     oParams.dPar2 = oCleIedf.nContoBancaInso
-                    Dim strContoEffetti As Integer = 0
-                    oCleIedf.LeggiContoEffetti(strContoEffetti)
+                    Dim nContoEffetti As Integer = 0
+                    oCleIedf.LeggiContoEffetti(nContoEffetti)
                     ' A zero account means no effects account is configured, and the import stops
                     ' before the unpaid-items program runs.
-                    If strContoEffetti = 0 Then
+                    If nContoEffetti = 0 Then
                         oApp.MsgBoxErr(oApp.Tr(Me, 128230022698279315, "Conto effetti non rilevato in personalizzazioni contabilità generale."))
                         Exit Sub
                     Else
-                        oParams.dPar3 = strContoEffetti
+                        oParams.dPar3 = nContoEffetti
                     End If
-                    Dim strCausaleInso As Integer = 0
-                    oCleIedf.LeggiCausaleInsoluti(strCausaleInso)
+                    Dim nCausaleInso As Integer = 0
+                    oCleIedf.LeggiCausaleInsoluti(nCausaleInso)
                     ' The causale is only checked to be configured here. It is not passed in
                     ' oParams.
-                    If strCausaleInso = 0 Then
+                    If nCausaleInso = 0 Then
                         oApp.MsgBoxErr(oApp.Tr(Me, 128230022698279319, "Causale insoluti non rilevata in personalizzazioni contabilità generale."))
                         Exit Sub
                     End If

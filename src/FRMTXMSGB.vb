@@ -51,7 +51,7 @@ Public Class FRMTXMSGB
 
 	End Sub
 
-	Public Overridable Sub FRMCGHPRF_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Public Overridable Sub FRMTXMSGB_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		Try
 
 			' Controls are set up before role settings are applied.

@@ -63,7 +63,7 @@ Partial Public Class FRMTXOPZI
         Me.InitControlsBeginEndInit(Me, True)
     End Sub
 
-    Public Overridable Sub FRMCGHPRF_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Public Overridable Sub FRMTXOPZI_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             ' Controls are configured, and GctlSetRoules is applied, before any value is assigned.
             ' The handlers that setting Checked raises therefore work on initialised controls.

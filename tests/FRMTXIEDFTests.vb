@@ -1,4 +1,4 @@
-''' <summary>The main window's own jobs, through FRMTXIEDF as the host opens it.</summary>
+''' <summary>The main window's own commands, through FRMTXIEDF as the host opens it.</summary>
 <Collection("db")>
 Public Class FRMTXIEDFTests
     Public Sub New()
