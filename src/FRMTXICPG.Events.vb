@@ -25,8 +25,7 @@ Partial Public Class FRMTXICPG
             Dim i As Integer = 0
             Dim Msg As String
 
-            Dim Separatore As Char() = New Char(0) {}
-            Separatore(0) = Chr(124)
+            Dim Separatore As Char() = {"|"c}
             vEventi = e.TipoEvento.Split(Separatore)
 
             For i = 0 To vEventi.Length - 1
@@ -60,8 +59,7 @@ Partial Public Class FRMTXICPG
             If e.TipoEvento.Length < 10 Then Exit Sub
 
             Dim vEventi As String()
-            Dim Separatore As Char() = New Char(0) {}
-            Separatore(0) = Chr(124)
+            Dim Separatore As Char() = {"|"c}
             vEventi = e.TipoEvento.Split(Separatore)
 
             For i = 0 To vEventi.Length - 1
@@ -75,10 +73,10 @@ Partial Public Class FRMTXICPG
                         frmScelta.ds = dsIcpg
                         ' The message is amount|account|account description|credit-note flag. The
                         ' flag must convert to Boolean.
-                        vRetMsg = CType(e.Message, String).Split(Separatore)
+                        vRetMsg = e.Message.Split(Separatore)
                         frmScelta.dImporto = CLN__STD.NTSCDec(vRetMsg(0))
-                        CType(frmScelta.lbConto, Label).Text = vRetMsg(1)
-                        CType(frmScelta.lbDesconto, Label).Text = vRetMsg(2)
+                        frmScelta.lbConto.Text = vRetMsg(1)
+                        frmScelta.lbDesconto.Text = vRetMsg(2)
                         frmScelta.bIsNotaCred = CType(vRetMsg(3), Boolean)
                         frmScelta.bIsregIva = False
                         frmScelta.ShowDialog()
@@ -93,7 +91,7 @@ Partial Public Class FRMTXICPG
                     Case "VISRITPAG:"
                         ' The message is line|account description|registration date|registration
                         ' number.
-                        vRetMsg = CType(e.Message, String).Split(Separatore)
+                        vRetMsg = e.Message.Split(Separatore)
 
                         frmScelta2 = NTSNewFormModal("FRMTXPEFT")
                         frmScelta2.Init(oMenu, Nothing, DittaCorrente, Nothing)
@@ -121,8 +119,8 @@ Partial Public Class FRMTXICPG
                         ' Unlike the withholding picker, the amount and account come from the
                         ' focused grid row, not from e.Message.
                         frmScelta.dImporto = CLN__STD.NTSCDec(grvPngr.NTSGetCurrentDataRow.Item("pn_importo"))
-                        CType(frmScelta.lbConto, Label).Text = grvPngr.NTSGetCurrentDataRow.Item("pn_conto").ToString
-                        CType(frmScelta.lbDesconto, Label).Text = grvPngr.NTSGetCurrentDataRow.Item("xx_conto").ToString
+                        frmScelta.lbConto.Text = grvPngr.NTSGetCurrentDataRow.Item("pn_conto").ToString
+                        frmScelta.lbDesconto.Text = grvPngr.NTSGetCurrentDataRow.Item("xx_conto").ToString
                         frmScelta.ShowDialog()
 
                         If frmScelta.bOk = True Then

@@ -136,7 +136,7 @@ Partial Public Class FRMTXIEDF
     ''' </summary>
     Public Overridable Sub InitControls()
         'Richiamo le initControls del padre
-        InitControlsBeginEndInit(DirectCast(Me, System.Windows.Forms.Control), False)
+        InitControlsBeginEndInit(Me, False)
         '
 
         Try
@@ -190,7 +190,7 @@ Partial Public Class FRMTXIEDF
         End Try
 
         'Continua con le personalizzazioni
-        InitControlsBeginEndInit(DirectCast(Me, System.Windows.Forms.Control), True)
+        InitControlsBeginEndInit(Me, True)
     End Sub
     ''' <summary>
     ''' Progress events carry their integer as text in e.Message. Every other event type goes to the
@@ -607,21 +607,14 @@ Partial Public Class FRMTXIEDF
                         oForm.ShowDialog()
                         '
                         If oParams.bPar1 Then
-                            Dim v(7) As String
                             ' The archive name is the path without its extension, then a
                             ' yyyyMMddHHmmss stamp, then the original extension. For example,
                             ' C:\asc\RITCOGE.txt becomes C:\asc\RITCOGE plus fourteen digits plus
                             ' .txt. Each part is padded to a fixed width, so a month of 7 gives
                             ' "07".
-                            v(0) = oCleIedf.strFileName.Substring(0, oCleIedf.strFileName.Length - infoFileIncPag.Extension.Length)
-                            v(1) = Format(Now.Year, "0000")
-                            v(2) = Format(Now.Month, "00")
-                            v(3) = Format(Now.Day, "00")
-                            v(4) = Format(Now.Hour, "00")
-                            v(5) = Format(Now.Minute, "00")
-                            v(6) = Format(Now.Second, "00")
-                            v(7) = infoFileIncPag.Extension
-                            strStampaPath = String.Concat(v)
+                            strStampaPath = oCleIedf.strFileName.Substring(0, oCleIedf.strFileName.Length - infoFileIncPag.Extension.Length) & _
+                                Format(Now.Year, "0000") & Format(Now.Month, "00") & Format(Now.Day, "00") & Format(Now.Hour, "00") & Format(Now.Minute, "00") & Format(Now.Second, "00") & _
+                                infoFileIncPag.Extension
                             ' CopyTo does not overwrite. If the stamped name already exists, an
                             ' IOException goes to the Catch below and the source file is kept. The
                             ' copy comes before the delete, so the source is only removed once the
@@ -765,16 +758,9 @@ Partial Public Class FRMTXIEDF
                     ' Effettuo la stampa della prima nota se selezionata a form
                     ' e se ho elaborato insoluti nella procedura
                     If oParams.bPar1 Then
-                        Dim v(7) As String
-                        v(0) = oCleIedf.strFileNameInso.Substring(0, oCleIedf.strFileNameInso.Length - infoFileInso.Extension.Length)
-                        v(1) = Format(Now.Year, "0000")
-                        v(2) = Format(Now.Month, "00")
-                        v(3) = Format(Now.Day, "00")
-                        v(4) = Format(Now.Hour, "00")
-                        v(5) = Format(Now.Minute, "00")
-                        v(6) = Format(Now.Second, "00")
-                        v(7) = infoFileInso.Extension
-                        strStampaPath = String.Concat(v)
+                        strStampaPath = oCleIedf.strFileNameInso.Substring(0, oCleIedf.strFileNameInso.Length - infoFileInso.Extension.Length) & _
+                            Format(Now.Year, "0000") & Format(Now.Month, "00") & Format(Now.Day, "00") & Format(Now.Hour, "00") & Format(Now.Minute, "00") & Format(Now.Second, "00") & _
+                            infoFileInso.Extension
                         infoFileInso.CopyTo(strStampaPath)
                         infoFileInso.Delete()
                         '

@@ -28,7 +28,7 @@ Partial Public Class FRMTXOPZI
         Me.InitializeComponent()
         ' The minimum size is taken from the designer size, so the window cannot be shrunk below
         ' the layout.
-        MyBase.MinimumSize = MyBase.Size
+        Me.MinimumSize = Me.Size
         Return True
     End Function
 
